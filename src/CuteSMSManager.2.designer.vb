@@ -1,0 +1,4 @@
+Partial Public Class CuteSMSManager
+    Inherits System.Windows.Forms.Form
+
+End Class

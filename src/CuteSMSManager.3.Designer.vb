@@ -1,0 +1,3 @@
+Partial Class CuteSMSManager
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,4 @@
+Partial Class CuteSMSManager
+    Inherits System.Windows.Forms.Form
+
+End Class
