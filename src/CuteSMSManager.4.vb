@@ -207,7 +207,7 @@ Partial Public Class CuteSMSManager
 
 34:         If Trim(gDatapath) = "" Then
 35:             gDatapath = Application.StartupPath
-36:             If Right(gDatapath, 1) <> "\" Then
+36:             If Microsoft.VisualBasic.Right(gDatapath, 1) <> "\" Then
 37:                 gDatapath = gDatapath + "\"
 38:             End If
 39:             txtDataPath.Text = gDatapath
@@ -221,7 +221,7 @@ Partial Public Class CuteSMSManager
 44:         ElseIf databasetype = 3 Then
 45:             rbMySQL.Checked = True
 46:         Else
-47:             If Right(gDatapath, 1) <> "\" Then
+47:             If Microsoft.VisualBasic.Right(gDatapath, 1) <> "\" Then
 48:                 gDatapath = gDatapath + "\"
 49:             End If
 50:             If cnOpen.State = 1 Then

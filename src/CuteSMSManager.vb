@@ -11,7 +11,7 @@ Imports System.Management
 
 Partial Public Class CuteSMSManager
 #Region "General Variable Declaration"
-    Dim SMS As SMSClass
+    Dim SMS As New SMSClass
     Dim fblnStopCheck As Boolean
     Dim fblnIsStartSending As Boolean
     Dim fintAutoSendTryCount As Integer

@@ -6,22 +6,6 @@ Imports System.Text
 
 
 Module Functions
-    <DllImport("kernel32")> Private Function WritePrivateProfileString( _
-    ByVal section As String, _
-    ByVal key As String, _
-    ByVal val As String, _
-    ByVal filePath As String) As Long
-    End Function
-
-    <DllImport("kernel32")> Private Function GetPrivateProfileString( _
-    ByVal section As String, _
-    ByVal key As String, _
-    ByVal def As String, _
-    ByVal retVal As StringBuilder, _
-    ByVal size As Integer, _
-    ByVal filePath As String) As Integer
-    End Function
-
     Public Sub WriteINI( _
                     ByVal Section As String, _
                     ByVal Key As String, _
@@ -153,7 +137,7 @@ Module Functions
                     End If
                     ' This runs even when no row matched, and then deletes nothing.
                     cnOpen.Execute("delete from outbox_table where sno=" & pid)
-                Case DeleteType.Sent
+                Case DeleteType.SentItems
                     Call rsDEL.Open("select * from sent_table where sno=" & pid, cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
                     If rsDEL.EOF = False Then
                         ' Sent rows put sent_date into compose_date and use status 1, which keeps
