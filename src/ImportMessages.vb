@@ -448,7 +448,7 @@ Public Class ImportMessages
                                 End If
                                 rsChk.Close()
                             End If
-                            If Trim(strArr(1).ToString) <> "" And Trim(strArr(3).ToString) <> "" Then
+                            If Trim(strArr(1).ToString) <> "" And Trim(strArr(4).ToString) <> "" Then
                                 tempGid = tempGid + 1
                                 strArr(0) = tempGid
                                 strArr(4) = strArr(4).ToString & "                                                                                                                                            "
