@@ -25,6 +25,33 @@ Public Class PhoneTests
     End Sub
 
     <Fact>
+    Public Sub AutoConnectTriesTheLinkOnceAfterTheStart()
+        Dim first As Integer = Said.Count
+        Run(Sub()
+                Main.chkAutoConnect.Checked = True
+                Main.Timer1.Enabled = True
+            End Sub)
+        Pump(1500)
+        Run(Sub() Main.chkAutoConnect.Checked = False)
+        Assert.Single(Said.Skip(first))
+        Assert.StartsWith("Connection Failed!!! ", Said.Last())
+        Assert.False(Run(Function() Main.Timer1.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectClearsThePhoneLabels()
+        Run(Sub()
+                Main.lblBatteryLevel.Text = "85%"
+                Main.picConnect.Visible = True
+                Main.picNotConnect.Visible = False
+            End Sub)
+        Assert.Empty(Messages(Sub() Raise(Main.picConnect, "Click")))
+        Assert.True(Run(Function() Main.picNotConnect.Visible And Not Main.picConnect.Visible))
+        Assert.Equal("", Run(Function() Main.lblBatteryLevel.Text))
+        Assert.Equal(16, Run(Function() Main.picBatteryHide.Left))
+    End Sub
+
+    <Fact>
     Public Sub SimImportNeedsAConnection()
         Assert.Equal({"There is no connection..."}, Click(Main.btnContactImportSim))
     End Sub
