@@ -27,6 +27,11 @@ Public Module App
         StartMessages = Messages(Sub() Main.Show(), DialogResult.Yes)
     End Sub
 
+    ''' <summary>A value of the program's settings file, read as the program reads it.</summary>
+    Public Function Setting(ByVal section As String, ByVal key As String) As String
+        Return Global.CuteSMSManager.Functions.ReadINI(section, key, Global.CuteSMSManager.Declarations.gINIFilePath)
+    End Function
+
     ''' <summary>Types the text into the next input box and presses OK.</summary>
     Public Sub Type(ByVal text As String)
         OnDialog.Enqueue(Sub(box)

@@ -87,7 +87,7 @@ Public Class ComposeTests
         Compose("", "Offer")
         Click(Main.btnAddMessage)
         Assert.Equal({"98001", "98002", "98003"}, Rows(Main.grdCompose).Select(Function(row) row(1)))
-        Assert.Equal("5", ReadSetting("Random", "NoofDigit"))
+        Assert.Equal("5", Setting("Random", "NoofDigit"))
     End Sub
 
     <Fact>
@@ -138,8 +138,4 @@ Public Class ComposeTests
         Assert.Equal({CObj("Hello ")}, Query("select message from outbox_table where contact_number='9876543210' and contact_name='Asha' and subject='Hi'").ToArray())
         Assert.Equal({CObj(Date.Today)}, Query("select compose_date from outbox_table").ToArray())
     End Sub
-
-    Private Shared Function ReadSetting(ByVal section As String, ByVal key As String) As String
-        Return Global.CuteSMSManager.Functions.ReadINI(section, key, Global.CuteSMSManager.Declarations.gINIFilePath)
-    End Function
 End Class

@@ -7,10 +7,6 @@ Public Class PreferenceTests
         Run(Sub() Main.TabControl1.SelectedTab = Main.TabPreference)
     End Sub
 
-    Private Shared Function Setting(ByVal section As String, ByVal key As String) As String
-        Return Global.CuteSMSManager.Functions.ReadINI(section, key, Path.Combine(ProgramFolder, "cutesmsmanager.ini"))
-    End Function
-
     <Fact>
     Public Sub PanelsFollowTheList()
         Run(Sub() Main.lstPreference.SelectedIndex = 1)
