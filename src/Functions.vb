@@ -625,7 +625,7 @@ Module Functions
 
             ' No file is created for an empty grid.
             If pGrid.Columns.Count = 0 Or pGrid.RowCount = 0 Then Exit Sub
-            mFile = New System.IO.FileStream(xlpath, IO.FileMode.OpenOrCreate)
+            mFile = New System.IO.FileStream(xlpath, System.IO.FileMode.OpenOrCreate)
             mWriter = New exc.ExcelWriter(mFile)
 
             mWriter.BeginWrite()

@@ -472,7 +472,7 @@ Public Class SMSClass
             flintj = 1
             ReDim fContactNo(1)
             ReDim fContactName(1)
-            Mscomm.Write("at+cpbr=3" & Chr(13) & Chr(10))
+            Mscomm.Write("at+cpbr=1" & Chr(13) & Chr(10))
             Waiting()
 
             ReDim fContactdetails(UBound(fContactNo, 1) + 1, 1)
@@ -725,8 +725,8 @@ Public Class SMSClass
                         flinti = flinti + 1
                         ' Each accepted entry requests the next index, so the whole phone book is
                         ' read by this chain of events while ReadPhoneBook sits in Waiting.
-                        ' ReadPhoneBook asks for index 3 with flinti = 1, so the requests run 3,
-                        ' 2, 3, 4 and so on.
+                        ' ReadPhoneBook asks for index 1 with flinti = 1, so the requests run 1,
+                        ' 2, 3 and so on.
                         Mscomm.Write("at+cpbr=" & flinti & " " & Chr(13) & Chr(10))
                     End If
                     If InStr(benu1, "ERROR") <> 0 Then
@@ -737,9 +737,10 @@ Public Class SMSClass
                 Case "GETINBOX"
                     gReceiveData = gReceiveData & benu1
                 ' Default branch, used whenever fRunFun is empty. Replies to Connect's unawaited
-                ' commands also land here and are appended to gReceiveData.
+                ' commands also land here and are appended to gReceiveData, before doit is set:
+                ' sendIt's callers read gReceiveData as soon as doit is True.
                 Case Else
-
+                    gReceiveData = gReceiveData & benu
                     If InStr(benu, mOK) > 0 Then
                         ' Each match sleeps 300 ms on the event thread before signalling, so
                         ' sendIt returns at least that long after the reply. mResult ends up as
@@ -761,7 +762,6 @@ Public Class SMSClass
                         Thread.Sleep(300)
                         mResult = benu
                     End If
-                    gReceiveData = gReceiveData & benu
 
             End Select
 

@@ -97,12 +97,12 @@ Public Module Lists
     ''' opens the file through the desktop, which this machine lacks: that message is expected.
     ''' </summary>
     Public Function Export(ByVal button As Button) As List(Of String())
-        For Each old As String In IO.Directory.GetFiles(ProgramFolder, "export*.xls")
-            IO.File.Delete(old)
+        For Each old As String In System.IO.Directory.GetFiles(ProgramFolder, "export*.xls")
+            System.IO.File.Delete(old)
         Next
         Click(button)
         Dim rows As New List(Of String())
-        Using stream As IO.FileStream = IO.File.OpenRead(IO.Directory.GetFiles(ProgramFolder, "export*.xls").Single()), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
+        Using stream As System.IO.FileStream = System.IO.File.OpenRead(System.IO.Directory.GetFiles(ProgramFolder, "export*.xls").Single()), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
             Do While reader.Read()
                 rows.Add(Enumerable.Range(0, reader.FieldCount).Select(Function(index) Convert.ToString(reader.GetValue(index))).ToArray())
             Loop

@@ -16,7 +16,7 @@ Public Class ImportTests
 
     Private Function WriteFile(ByVal name As String, ByVal ParamArray lines As String()) As String
         Dim file As String = Path.Combine(fFolder, name)
-        IO.File.WriteAllLines(file, lines)
+        System.IO.File.WriteAllLines(file, lines)
         Return file
     End Function
 
