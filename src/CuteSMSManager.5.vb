@@ -227,6 +227,9 @@ Partial Public Class CuteSMSManager
         Const mcConModule As String = "cboGroupSelect_Leave"
 
 1:          Try
+                ' A typed group name selects that group: Mono's selection follows single keys,
+                ' not the typed text.
+                If cboGroupSelect.FindStringExact(cboGroupSelect.Text) >= 0 Then cboGroupSelect.SelectedIndex = cboGroupSelect.FindStringExact(cboGroupSelect.Text)
 2:              If Not Trim(cboGroupSelect.Text) = "" Then
 3:                  If cboGroupSelect.Items.Count > 0 Then
 4:                      If cboGroupSelect.SelectedIndex >= 0 Then

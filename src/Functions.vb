@@ -95,7 +95,9 @@ Module Functions
         ' nothing matches.
         index = t_combo.FindString(sTest)
         If index <> -1 Then
-            t_combo.SelectedText = ""
+            ' Leaving the index first puts the item's whole text back even when it is already
+            ' the selected one.
+            t_combo.SelectedIndex = -1
             t_combo.SelectedIndex = index
             ' Selecting the completed tail lets the next keystroke overwrite it. Setting Handled
             ' stops the typed character being inserted a second time.
@@ -190,7 +192,7 @@ Module Functions
         index = -1
         index = cb.FindString(sTest)
         If index <> -1 Then
-            cb.SelectedText = ""
+            cb.SelectedIndex = -1
             cb.SelectedIndex = index
             cb.SelectionStart = sTest.Length
             cb.SelectionLength = cb.Text.Length

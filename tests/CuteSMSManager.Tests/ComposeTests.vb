@@ -38,6 +38,19 @@ Public Class ComposeTests
     End Sub
 
     <Fact>
+    Public Sub TypedNumberCompletesToTheContactOrStaysAsTyped()
+        Run(Sub() Main.cboToNumber.Text = "")
+        TypeKeys(Main.cboToNumber, "9876543210")
+        Assert.Equal("9876543210", Run(Function() Main.cboToNumber.Text))
+        Compose("", "Hello")
+        Click(Main.btnAddMessage)
+        Assert.Equal({New String() {"1", "9876543210", "Asha", "", "Hello"}}, Rows(Main.grdCompose))
+        Run(Sub() Main.cboToNumber.Text = "")
+        TypeKeys(Main.cboToNumber, "98760")
+        Assert.Equal("98760", Run(Function() Main.cboToNumber.Text))
+    End Sub
+
+    <Fact>
     Public Sub EachModeRefusesWhatItCannotCompose()
         Assert.Equal({"Empty message..."}, Click(Main.btnAddMessage))
         Compose("", "Hello")

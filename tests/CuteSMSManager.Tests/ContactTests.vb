@@ -113,4 +113,18 @@ Public Class ContactTests
         ' The grid's new-entry row is written too, as an empty row.
         Assert.Equal({New String() {"S.No", "Phone Number", "Name", "Group"}, New String() {"1", "9876543210", "Asha", "Friends"}, New String() {"", "", "", ""}}, sheet)
     End Sub
+
+    <Fact>
+    Public Sub TypedGroupNameIsTheContactsGroup()
+        Enter("9000000002", "Dev", "")
+        Run(Sub()
+                Main.TabControl1.SelectedTab = Main.TabContact
+                Main.cboGroupSelect.SelectedIndex = Main.cboGroupSelect.Items.IndexOf("General")
+                Main.cboGroupSelect.SelectAll()
+            End Sub)
+        TypeKeys(Main.cboGroupSelect, "friends")
+        Raise(Main.cboGroupSelect, "Leave")
+        Assert.Empty(Click(Main.btnContactSave))
+        Assert.Equal({CObj("Friends")}, Query("select group_name from contact_table c inner join group_table g on c.group_id=g.group_id where contact_number='9000000002'").ToArray())
+    End Sub
 End Class

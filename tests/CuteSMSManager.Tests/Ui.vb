@@ -71,6 +71,20 @@ Public Module Ui
         Run(Sub() GetType(Control).GetMethod("On" & eventName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty}))
     End Sub
 
+    ''' <summary>
+    ''' Types the text key by key as a keyboard does: the box's KeyPress first, and a key that it
+    ''' leaves unhandled goes in at the caret, over the selection.
+    ''' </summary>
+    Public Sub TypeKeys(ByVal box As ComboBox, ByVal text As String)
+        Run(Sub()
+                For Each key As Char In text
+                    Dim e As New KeyPressEventArgs(key)
+                    GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
+                    If Not e.Handled Then box.SelectedText = key
+                Next
+            End Sub)
+    End Sub
+
     ''' <summary>Lets the message loop run for the given time, so that timers tick.</summary>
     Public Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)
