@@ -62,7 +62,7 @@ Partial Public Class CuteSMSManager
         pnlRegister.Visible = True
     End Sub
     Private Sub TabAbout_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabAbout.Enter
-        pnlRegister.Visible = False
+        If Not pnlRegister.Contains(ActiveControl) Then pnlRegister.Visible = False
     End Sub
 
     Private Sub btnRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegister.Click

@@ -52,17 +52,28 @@ Public Class WindowTests
     Public Sub RegisteringRefusesEmptyFieldsAndAWrongKey()
         Click(Main.btnCodeRegister)
         Assert.True(Run(Function() Main.pnlRegister.Visible))
+        ' Fields are focused as clicks focus them.
         Run(Sub()
+                Main.txtUserName.Select()
                 Main.txtUserName.Text = ""
                 Main.txtRegisterKey.Text = ""
             End Sub)
         Assert.Equal({"Register name,code or key empty..."}, Click(Main.btnRegister))
         Run(Sub()
                 Main.txtUserName.Text = "Tester"
+                Main.txtRegisterKey.Select()
                 Main.txtRegisterKey.Text = "12345-12345-12345-12345"
             End Sub)
         Assert.Equal(Run(Function() Main.txtRegisteredCode.Text), Run(Function() Main.txtRegisterCode.Text))
         Assert.Equal({"Not a valid key..."}, Click(Main.btnRegister))
+        Assert.True(Run(Function() Main.pnlRegister.Visible))
+        ' The page entered again from another, as a click on the tabs does, hides the panel.
+        Run(Sub()
+                Main.TabControl1.Select()
+                Main.TabControl1.SelectedTab = Main.TabCompose
+                Main.TabControl1.SelectedTab = Main.TabAbout
+            End Sub)
+        Assert.False(Run(Function() Main.pnlRegister.Visible))
         Assert.True(Global.CuteSMSManager.Declarations.gblnIsDemo)
         Assert.True(Run(Function() Main.lblDemoVersion.Visible))
     End Sub
