@@ -138,7 +138,8 @@ Public Module Ui
                 fHandled.Add(form)
                 Said.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)))
                 form.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.Cancel)
-            ElseIf form.Modal AndAlso OnDialog.Count > 0 Then
+            ElseIf form.Modal AndAlso OnDialog.Count > 0 AndAlso CBool(GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)) Then
+                ' Not before its Load has ended: a Load that calls DoEvents lets this timer tick.
                 fHandled.Add(form)
                 ' Run after this tick: a timer does not tick again while its Tick runs, and the
                 ' dialog's steps may open message boxes that it has to answer.
