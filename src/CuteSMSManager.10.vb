@@ -5,7 +5,7 @@ Partial Public Class CuteSMSManager
     ''' Each tick counts toward auto-send. Sending starts every N ticks, where N is txtAutoRefresh.
     ''' </summary>
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        lblDateTime.Text = Format(Now, "dd/MM/yyyy hh:mm")
+        lblDateTime.Text = Format(Now, "dd/MM/yyyy HH:mm")
         fintAutoSendTryCount = fintAutoSendTryCount + 1
         ' A zero or non-numeric refresh value turns auto-send off, but ticks keep being counted.
         If Val(txtAutoRefresh.Text) > 0 Then

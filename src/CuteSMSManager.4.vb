@@ -16,7 +16,7 @@ Partial Public Class CuteSMSManager
 3:          Me.Text = proTitle
 4:          Me.Width = 800
 5:          Me.Height = 600
-6:          lblDateTime.Text = Format(Now, "dd/MM/yyyy hh:mm")
+6:          lblDateTime.Text = Format(Now, "dd/MM/yyyy HH:mm")
 7:          lblVersion.Text = "Version : " & pVersion
 8:          TabControl1.Controls.Remove(TabControl1.TabPages.Item(3))
 9:          gblnIsDemo = keyregister.CheckDemoVersion

@@ -264,7 +264,7 @@ Partial Public Class CuteSMSManager
 2:              If Not Trim(cboGroupFilter.Text) = "" Then
 3:                  If cboGroupFilter.Items.Count > 0 Then
 4:                      If cboGroupFilter.SelectedIndex >= 0 Then
-5:                          cboGroupFilter.Text = cboGroupSelect.Items.Item(cboGroupFilter.SelectedIndex)
+5:                          cboGroupFilter.Text = cboGroupFilter.Items.Item(cboGroupFilter.SelectedIndex)
 6:                      Else
 7:                          cboGroupFilter.Text = cboGroupFilter.Items.Item(0)
 8:                      End If

@@ -91,7 +91,7 @@ Partial Public Class CuteSMSManager
 46:                 End If
 47:                 pbarSendingProgress.Value = ilngcount
 48:                 If Trim(grdOutbox.Item(3, ilngcount).Value) <> "" And Trim(grdOutbox.Item(6, ilngcount).Value) <> "" Then
-49:                     lblSendingprogress.Text = "Senting message (" & (intCurrentRecord) & " of " & (ilngcount + 1) & ")"
+49:                     lblSendingprogress.Text = "Senting message (" & (ilngcount + 1) & " of " & (intCurrentRecord) & ")"
 50:                     TmpMobile = Trim(grdOutbox.Item(3, ilngcount).Value)
 51:                     TmpMessage = Trim(grdOutbox.Item(6, ilngcount).Value)
 52:                     grdOutbox.Item(7, ilngcount).Value = "Sending..."
@@ -102,7 +102,7 @@ Partial Public Class CuteSMSManager
 57:                     TmpMessage = Trim(Microsoft.VisualBasic.Left(TmpMessage, 165))
 58:                     If SMS.SendSMS(TmpMobile, TmpMessage) Then
 59:                         If chkSaveSentMessage.Checked Then
-60:                             Call cnOpen.Execute("insert into sent_table(sent_date,sent_time,contact_number,contact_name,subject,message,status) values('" & Format(Now, "dd/MM/yyyy") & "','" & Format(Now, "hh:mm:ss") & "','" & Replace(Trim(grdOutbox.Item(3, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(4, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(5, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(6, ilngcount).Value), "'", "''") & "',0)")
+60:                             Call cnOpen.Execute("insert into sent_table(sent_date,sent_time,contact_number,contact_name,subject,message,status) values('" & Format(Now, "dd/MM/yyyy") & "','" & Format(Now, "HH:mm:ss") & "','" & Replace(Trim(grdOutbox.Item(3, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(4, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(5, ilngcount).Value), "'", "''") & "','" & Replace(Trim(grdOutbox.Item(6, ilngcount).Value), "'", "''") & "',0)")
 61:                         End If
 62:                         Call cnOpen.Execute("delete from outbox_table where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
 63:                         grdOutbox.Item(7, ilngcount).Value = "Sent"
@@ -129,6 +129,13 @@ Partial Public Class CuteSMSManager
 84:                             End If
 85:                         End If
 86:                     End If
+                    ElseIf intretry > 0 Then
+                        ' A row without a number or a message can never be sent, so with retries on
+                        ' it leaves the outbox for the deleted items at once, counted as unsent;
+                        ' else the passes would never end.
+                        DeleteRecord(Val(grdOutbox.Item(0, ilngcount).Value), DeleteType.Outbox)
+                        cnOpen.Execute("delete from outbox_table where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
+                        cnOpen.Execute("update info_table set unsent_items=unsent_items+1")
 87:                 End If
 88:                 lblSendingprogress.Text = ""
 89:             Next

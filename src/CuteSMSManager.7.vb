@@ -95,6 +95,8 @@ Partial Public Class CuteSMSManager
 12:         ProgressStart("Loading data...", rsRead.RecordCount)
 13:         Do While Not rsRead.EOF
 14:             ProgressIncrement()
+                ' A fresh row for each record, so a null field shows blank.
+                ReDim pStr(7)
 15:             If Not IsDBNull(rsRead("sno").Value) Then
 16:                 pStr(0) = rsRead("sno").Value
 17:             End If
@@ -135,8 +137,8 @@ Partial Public Class CuteSMSManager
 #Region " loadTemplate "
     ''' <summary>
     ''' Fills grdTemplate and grdTemplateSelect together, one row each per record, so both grids
-    ''' keep the same order and row index. pSelect(0) is reset for each record, so a null message
-    ''' gives a blank picker row rather than the previous text.
+    ''' keep the same order and row index. pSelect(0) and pStr(2) are reset for each record, so a
+    ''' null message gives blank rows rather than the previous text.
     ''' </summary>
     Private Sub loadTemplate()
 1:      If cnOpen.State <> 1 Then
@@ -156,6 +158,7 @@ Partial Public Class CuteSMSManager
 13:         Dim pCount As Long = grdTemplate.RowCount
 14:         Do While Not rsRead.EOF
 15:             pSelect(0) = ""
+                pStr(2) = ""
 16:             If Not IsDBNull(rsRead("sno").Value) Then
 17:                 pStr(0) = rsRead("sno").Value
 18:             End If
@@ -292,7 +295,7 @@ Partial Public Class CuteSMSManager
 36:                 pStr(2) = Format(rsRead("sent_date").Value, "dd/MM/yyyy")
 37:             End If
 38:             If Not IsDBNull(rsRead("sent_time").Value) Then
-39:                 pStr(2) = pStr(2) & " " & Format(rsRead("sent_time").Value, "hh:mm:ss")
+39:                 pStr(2) = pStr(2) & " " & Format(rsRead("sent_time").Value, "HH:mm:ss")
 40:             End If
 41:             If Not IsDBNull(rsRead("contact_number").Value) Then
 42:                 pStr(3) = rsRead("contact_number").Value

@@ -12,8 +12,8 @@ Partial Public Class CuteSMSManager
     End Function
 
     Private Sub ResendSentItems()
-        ' Every error is skipped, so the delete, the insert and the grid removal each run whether
-        ' or not the step before them succeeded.
+        ' Every error is skipped, but a row leaves the sent items, and the grid, only once its copy
+        ' is in the outbox.
         On Error Resume Next
         ' RowCount includes the grid's new-record row when one is shown, so more than one row is
         ' needed before anything is resent.
@@ -23,11 +23,14 @@ Partial Public Class CuteSMSManager
                 For intRowIndex = grdSentItem.SelectedRows.Count - 1 To 0 Step -1
                     ' Rows come from the last selected one backwards, because removing a grid row
                     ' shrinks SelectedRows and shifts the indexes of the rows after it.
-                    cnOpen.Execute("delete from sent_table where sno=" & Val(grdSentItem.Item(0, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value))
                     ' Columns 3 to 6 carry the number, name, subject and text, and the copy goes
                     ' to the outbox with retry reset to 0 and today's date.
+                    Err.Clear()
                     cnOpen.Execute("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('" & Format(Now, "dd/MM/yyyy") & "','" & SqlText(grdSentItem.Item(3, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdSentItem.Item(4, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdSentItem.Item(5, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdSentItem.Item(6, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value) & "',0" & ")")
-                    grdSentItem.Rows.Remove(grdSentItem.SelectedRows.Item(intRowIndex))
+                    If Err.Number = 0 Then
+                        cnOpen.Execute("delete from sent_table where sno=" & Val(grdSentItem.Item(0, grdSentItem.SelectedRows.Item(intRowIndex).Index).Value))
+                        grdSentItem.Rows.Remove(grdSentItem.SelectedRows.Item(intRowIndex))
+                    End If
                 Next
             End If
         End If
@@ -40,9 +43,12 @@ Partial Public Class CuteSMSManager
                 For intRowIndex = grdDelete.SelectedRows.Count - 1 To 0 Step -1
                     ' Same backward order as for sent items, because removing a selected row
                     ' shifts the later indexes.
-                    cnOpen.Execute("delete from delete_table where sno=" & Val(grdDelete.Item(0, grdDelete.SelectedRows.Item(intRowIndex).Index).Value))
+                    Err.Clear()
                     cnOpen.Execute("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('" & Format(Now, "dd/MM/yyyy") & "','" & SqlText(grdDelete.Item(3, grdDelete.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdDelete.Item(4, grdDelete.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdDelete.Item(5, grdDelete.SelectedRows.Item(intRowIndex).Index).Value) & "','" & SqlText(grdDelete.Item(6, grdDelete.SelectedRows.Item(intRowIndex).Index).Value) & "',0" & ")")
-                    grdDelete.Rows.Remove(grdDelete.SelectedRows.Item(intRowIndex))
+                    If Err.Number = 0 Then
+                        cnOpen.Execute("delete from delete_table where sno=" & Val(grdDelete.Item(0, grdDelete.SelectedRows.Item(intRowIndex).Index).Value))
+                        grdDelete.Rows.Remove(grdDelete.SelectedRows.Item(intRowIndex))
+                    End If
                 Next
             End If
         End If
@@ -250,7 +256,7 @@ Partial Public Class CuteSMSManager
                 ' exception skips this line.
                 rsTemp.Close()
 44:
-                cnOpen.Execute("insert into inbox_table(message_date,contact_number,contact_name,message,message_time) values(" & newMessage(1) & ",'" & SqlText(newMessage(2)) & "','" & SqlText(newMessage(3)) & "','" & SqlText(newMessage(4)) & "','" & SqlText(newMessage(5)) & "')")
+                cnOpen.Execute("insert into inbox_table(message_date,contact_number,contact_name,message,message_time) values('" & newMessage(1) & "','" & SqlText(newMessage(2)) & "','" & SqlText(newMessage(3)) & "','" & SqlText(newMessage(4)) & "','" & SqlText(newMessage(5)) & "')")
 45:
                 ' received_items rises by one for each inserted message, including repeats of a
                 ' message read before.

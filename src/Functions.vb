@@ -134,7 +134,7 @@ Module Functions
                         ' Text fields have single quotes doubled, while contact_number goes in
                         ' unquoted and must stay numeric. Status 0 marks an outbox row.
                         cnOpen.Execute("insert into delete_table (compose_date,contact_number,contact_name,subject,message,status) values('" & _
-                        Format(rsDEL.Fields("compose_date").Value, "dd/MM/yyyy hh:mm:ss") & "'," & rsDEL.Fields("contact_number").Value & ",'" & _
+                        Format(rsDEL.Fields("compose_date").Value, "dd/MM/yyyy HH:mm:ss") & "'," & rsDEL.Fields("contact_number").Value & ",'" & _
                         Replace(rsDEL.Fields("contact_name").Value & "", "'", "''") & "','" & Replace(rsDEL.Fields("subject").Value & "", "'", "''") & "','" & Replace(rsDEL.Fields("message").Value & "", "'", "''") & "',0)")
                     End If
                     ' This runs even when no row matched, and then deletes nothing.
@@ -145,7 +145,7 @@ Module Functions
                         ' Sent rows put sent_date into compose_date and use status 1, which keeps
                         ' the two sources apart in delete_table.
                         cnOpen.Execute("insert into delete_table (compose_date,contact_number,contact_name,subject,message,status) values('" & _
-                        Format(rsDEL.Fields("sent_date").Value, "dd/MM/yyyy hh:mm:ss") & "'," & rsDEL.Fields("contact_number").Value & ",'" & _
+                        Format(rsDEL.Fields("sent_date").Value, "dd/MM/yyyy HH:mm:ss") & "'," & rsDEL.Fields("contact_number").Value & ",'" & _
                         Replace(rsDEL.Fields("contact_name").Value & "", "'", "''") & "','" & Replace(rsDEL.Fields("subject").Value & "", "'", "''") & "','" & Replace(rsDEL.Fields("message").Value & "", "'", "''") & "',1)")
                     End If
                     cnOpen.Execute("delete from sent_table where sno=" & pid)
@@ -157,6 +157,8 @@ Module Functions
         Catch ex As Exception
 
             MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : " & "DeleteRecord" & vbCrLf & "Module name : " & "Functions", proTitle)
+        Finally
+            If rsDEL.State = 1 Then rsDEL.Close()
         End Try
     End Sub
     ''' <summary>
@@ -271,9 +273,9 @@ Module Functions
         ' Blank input becomes 11 Nov 1111 instead of failing to parse.
         If Trim(DateString) = "" Then DateString = "11/11/1111"
         Dte2 = Convert.ToDateTime(DateString)
-        ' A "/" in the format emits the current culture's date separator, not a literal slash,
-        ' which is why the split below also accepts "-".
-        DateString = Format(Dte2.Date, "dd/MM/yyyy")
+        ' A bare "/" in the format would emit the culture's date separator, such as "." or "-",
+        ' so it is escaped to stay the slash that the split below looks for first.
+        DateString = Format(Dte2.Date, "dd\/MM\/yyyy")
         Try
             If InStr(DateString, "/") > 0 Then
                 RStr = Split(DateString, "/")
@@ -346,7 +348,8 @@ Module Functions
                         Counter = 1
                         intFromPos = intI + 1
                     ElseIf Counter = 1 Then
-                        strMM = Mid(pdtDate, intFromPos, intI - 1)
+                        strMM = Mid(pdtDate, intFromPos, intI - intFromPos)
+                        strYY = Mid(pdtDate, intI + 1)
                         Counter = 2
                     End If
 
@@ -362,10 +365,10 @@ Module Functions
                 strMM = Left(strMM, 2)
             End If
 
-            ' From here the year is dropped: only day and month survive as four digits, so any
-            ' entry with a separator always gets the current year below. 5/3 becomes 0503 and then
-            ' 05/03 with the current year.
-            pdtDate = Microsoft.VisualBasic.Right(("00" & strDD), 2) & Microsoft.VisualBasic.Right(("00" & strMM), 2)
+            ' Day and month become four digits, followed by the year typed after the second
+            ' separator, if any. 5/3 becomes 0503 and then 05/03 with the current year; 5/3/2024
+            ' becomes 05032024 and keeps its year below.
+            pdtDate = Microsoft.VisualBasic.Right(("00" & strDD), 2) & Microsoft.VisualBasic.Right(("00" & strMM), 2) & strYY
 
             strDD = ""
             strMM = ""
@@ -417,8 +420,9 @@ Module Functions
         ' 01, so the result always has both parts.
         If Val(strMM) = 0 Or Val(strMM) > 12 Then strMM = Format(Date.Today.Date, "MM")
 
-        ' Only an all-digit entry of eight or more characters keeps its own year, taken from its
-        ' last four digits, so 25122023 gives 25/12/2023.
+        ' Only an entry of eight or more digits, or one typed with a four-digit year after its
+        ' separators, keeps its own year, taken from its last four digits, so 25122023 gives
+        ' 25/12/2023.
         If Len(pdtDate) >= 8 Then
             strYY = Microsoft.VisualBasic.Right(pdtDate, 4)
             If Val(strYY) <> 0 Then
@@ -613,7 +617,7 @@ Module Functions
     Public Sub ExportExcel(ByVal pGrid As System.Windows.Forms.DataGridView)
         Dim strValue As String
         ' A timestamp down to the second gives each export its own file.
-        Dim xlpath As String = gExcelFilePath & "export" & Trim(Format(Now, "ddMMyyyyhhmmss")) & ".xls"
+        Dim xlpath As String = gExcelFilePath & "export" & Trim(Format(Now, "ddMMyyyyHHmmss")) & ".xls"
 
         Dim mFile As System.IO.FileStream
         Dim mWriter As exc.ExcelWriter
@@ -672,6 +676,9 @@ Module Functions
             System.Diagnostics.Process.Start(xlpath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, proTitle)
+        Finally
+            ' Closed here only when the export stopped part way; a finished export has closed it.
+            If mFile IsNot Nothing Then mFile.Close()
         End Try
     End Sub
 

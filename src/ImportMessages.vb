@@ -279,10 +279,10 @@ Public Class ImportMessages
                     End If
 
                     rsExcel = CreateObject("ADODB.Recordset")
-                    ' The range covers columns A to Z, from row Start-1 to row End. With Start 2
-                    ' and End 100 this gives [Sheet1$A1:Z100]. Column numbers above 26 never reach
+                    ' The range covers columns A to Z, from row Start to row End. With Start 2
+                    ' and End 100 this gives [Sheet1$A2:Z100]. Column numbers above 26 never reach
                     ' a field, and the fieldCount checks below leave those values empty.
-                    rsExcel.Open("Select * from [" & Trim(txtSheetName.Text) & "$A" & Trim(Val(txtStartRow.Text) - 1) & ":Z" & Trim(Val(txtEndRow.Text)) & "]", cnExcel, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                    rsExcel.Open("Select * from [" & Trim(txtSheetName.Text) & "$A" & Trim(Val(txtStartRow.Text)) & ":Z" & Trim(Val(txtEndRow.Text)) & "]", cnExcel, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
                     ' Sequence numbers continue after grdCompose.RowCount - 1.
                     tempGid = CuteSMSManager.grdCompose.RowCount - 1
                     Me.Cursor = Cursors.WaitCursor
@@ -304,7 +304,7 @@ Public Class ImportMessages
                             If rsChk.EOF = False Then strArr(1) = Trim(rsChk.Fields(0).Value)
                             rsChk.Close()
                         End If
-                        If fieldCount > ContactColumnNo Then If IsDBNull(rsExcel.Fields(MessageColumnNo).Value.ToString) = False Then strArr(3) = rsExcel.Fields(ContactColumnNo).Value.ToString
+                        If fieldCount > ContactColumnNo Then If IsDBNull(rsExcel.Fields(ContactColumnNo).Value.ToString) = False Then strArr(3) = rsExcel.Fields(ContactColumnNo).Value.ToString
                         If fieldCount > MessageColumnNo Then If IsDBNull(rsExcel.Fields(MessageColumnNo).Value.ToString) = False Then strArr(4) = rsExcel.Fields(MessageColumnNo).Value.ToString
                         If Val(Me.Tag) = 1 Then
                             If Trim(strArr(1)) <> "" And Trim(strArr(4)) <> "" Then
@@ -359,8 +359,7 @@ Public Class ImportMessages
                     If cboSeparator.Text = "Fixed Width" Then
                         'chk if starting more then ending or not
                         For L3 = 0 To grdColumnNos.RowCount - 1
-                            If Val(grdColumnNos.Rows(L3).Cells(1).Value) > Val(grdColumnNos.Rows(L3).Cells(2).Value) And _
-                            Val(grdColumnNos.Rows(L3).Cells(1).Value) <= Val(grdColumnNos.Rows(L3).Cells(2).Value) Then
+                            If Val(grdColumnNos.Rows(L3).Cells(1).Value) > Val(grdColumnNos.Rows(L3).Cells(2).Value) Then
                                 MsgBox("Specified columnn width mismatch..." & vbCrLf & "Ex. 1-10,17-25,11-16", vbInformation + vbOKOnly, proTitle)
                                 Exit Sub
                             End If
@@ -418,13 +417,13 @@ Public Class ImportMessages
                         ElseIf UCase(Trim(cboSeparator.Text)) = "FIXED WIDTH" Then
                             ' The padding lets Substring read fields that run past the end of a
                             ' short line. Length is Ending - Starting, so Starting 5 and Ending 15
-                            ' gives Substring(4, 10).
+                            ' gives Substring(4, 10). A row left unmapped, starting at 0, stays empty.
                             myStr = myStr & "                                                                                                                                                                                               "
-                            strArr(1) = Trim(myStr.Substring(Val(grdColumnNos.Rows(0).Cells(1).Value) - 1, Val(grdColumnNos.Rows(0).Cells(2).Value) - Val(grdColumnNos.Rows(0).Cells(1).Value)))
-                            strArr(2) = Trim(myStr.Substring(Val(grdColumnNos.Rows(1).Cells(1).Value) - 1, Val(grdColumnNos.Rows(1).Cells(2).Value) - Val(grdColumnNos.Rows(1).Cells(1).Value)))
-                            strArr(3) = Trim(myStr.Substring(Val(grdColumnNos.Rows(2).Cells(1).Value) - 1, Val(grdColumnNos.Rows(2).Cells(2).Value) - Val(grdColumnNos.Rows(2).Cells(1).Value)))
+                            If Val(grdColumnNos.Rows(0).Cells(1).Value) > 0 Then strArr(1) = Trim(myStr.Substring(Val(grdColumnNos.Rows(0).Cells(1).Value) - 1, Val(grdColumnNos.Rows(0).Cells(2).Value) - Val(grdColumnNos.Rows(0).Cells(1).Value)))
+                            If Val(grdColumnNos.Rows(1).Cells(1).Value) > 0 Then strArr(2) = Trim(myStr.Substring(Val(grdColumnNos.Rows(1).Cells(1).Value) - 1, Val(grdColumnNos.Rows(1).Cells(2).Value) - Val(grdColumnNos.Rows(1).Cells(1).Value)))
+                            If Val(grdColumnNos.Rows(2).Cells(1).Value) > 0 Then strArr(3) = Trim(myStr.Substring(Val(grdColumnNos.Rows(2).Cells(1).Value) - 1, Val(grdColumnNos.Rows(2).Cells(2).Value) - Val(grdColumnNos.Rows(2).Cells(1).Value)))
                             If Val(Me.Tag) = 1 Then
-                                strArr(4) = Trim(myStr.Substring(Val(grdColumnNos.Rows(3).Cells(1).Value) - 1, Val(grdColumnNos.Rows(3).Cells(2).Value) - Val(grdColumnNos.Rows(3).Cells(1).Value)))
+                                If Val(grdColumnNos.Rows(3).Cells(1).Value) > 0 Then strArr(4) = Trim(myStr.Substring(Val(grdColumnNos.Rows(3).Cells(1).Value) - 1, Val(grdColumnNos.Rows(3).Cells(2).Value) - Val(grdColumnNos.Rows(3).Cells(1).Value)))
                             End If
                         End If
                         If UCase(Trim(cboSeparator.Text)) <> "FIXED WIDTH" Then
@@ -493,6 +492,7 @@ Public Class ImportMessages
                 ' Finally also runs on every Exit Sub inside Try, so the cursor is restored. State
                 ' 1 is adStateOpen, so only open objects are closed.
                 Me.Cursor = Cursors.Default
+                If objReader IsNot Nothing Then objReader.Close()
                 If rsExcel.State = 1 Then rsExcel.Close()
                 If rsChk.State = 1 Then rsChk.Close()
                 If cnExcel.State = 1 Then cnExcel.Close()
@@ -504,9 +504,8 @@ Public Class ImportMessages
     End Sub
     ''' <summary>
     ''' Returns True only when a new contact row is inserted. It returns False with no connection,
-    ''' when Val of the phone is 0, or when the number already exists. The existence check queries
-    ''' Val of the phone while the insert stores the trimmed text. For example "0123" is looked up
-    ''' as '123'.
+    ''' when Val of the phone is 0, or when the number already exists. The existence check looks up
+    ''' the trimmed text that the insert stores, so "0123" is found again as '0123'.
     ''' </summary>
     Private Function SaveContactFromImport(ByVal pArray) As Boolean
         If cnOpen.State <> 1 Then
@@ -516,7 +515,7 @@ Public Class ImportMessages
         Dim rsChk As New ADODB.Recordset
 
         If Val(pArray(1)) > 0 Then
-            rsChk.Open("select * from contact_table where contact_number='" & Val(pArray(1)) & "'", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rsChk.Open("select * from contact_table where contact_number='" & Replace(Trim(pArray(1)), "'", "''") & "'", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If rsChk.EOF = True Then
                 ' A blank name is stored as a fixed placeholder so the contact still gets a name.
                 If Trim(CStr(pArray(2))) = "" Then pArray(2) = "No Name(Imported)"
@@ -581,7 +580,7 @@ Public Class ImportMessages
                 Do While objReader.Peek <> -1
                     Application.DoEvents()
                     myStr = objReader.ReadLine()
-                    If myStr.Substring(0, 1) = "[" Then
+                    If myStr.StartsWith("[") Then
                         myStr = Replace(myStr, "[", "")
                         myStr = Replace(myStr, "]", "")
                         lstSettings.Items.Add(myStr)

@@ -209,7 +209,9 @@ Public Class SMSClass
             Dim doit As Boolean = sendIt("AT+CSQ", "OK", "ERROR", 1)
             If doit Then
                 Application.DoEvents()
-                GetSignalStrength = CompMsg(Mid(gReceiveData, InStr(gReceiveData, ",") + 1, 2)) + "%"
+                ' The signal is the number before the comma of "+CSQ: 20,99", on a scale of 0 to
+                ' 31 (the number after it is the bit error rate): 20 gives "64%".
+                GetSignalStrength = Val(Mid(gReceiveData, InStr(gReceiveData, ":") + 1)) * 100 \ 31 & "%"
             Else
                 GetSignalStrength = "UnKnown"
             End If
@@ -423,14 +425,14 @@ Public Class SMSClass
                 mResult = ""
                 doit1 = sendIt("AT" & Chr(13) & Chr(10), "OK", "ERROR", 1)
                 If doit1 Then
-                    ' Switches to PDU mode. Nothing here switches back to the text mode that
-                    ' Connect set.
+                    ' Switches to PDU mode; the text mode that Connect set is restored after the
+                    ' send, below.
                     doit1 = sendIt("AT+CMGF=0" & Chr(13) & Chr(10), "OK", "ERROR", 1)
                     If doit1 Then
                         ' Waits for the ">" prompt. The PDU that follows is ended by Chr(26),
                         ' which submits it.
                         doit1 = sendIt("AT+CMGS=" & lnth & Chr(13) & Chr(10), ">", "ERROR", 1)
-                        If doit1 Then
+                        If doit1 And mResult = "OK" Then
                             doit = sendIt(Msg & Chr(26), "OK", "ERROR", 1)
                         End If
                     End If
@@ -439,19 +441,21 @@ Public Class SMSClass
                 mResult = ""
                 ' The text-mode path relies on the AT+CMGF=1 sent by Connect.
                 doit = sendIt("AT+CMGS=" & Chr(34) & MobNo & Chr(34), ">", "ERROR", 1)
-                If doit Then
+                ' The text follows only the prompt, which leaves mResult "OK"; an error leaves "ERR".
+                If doit And mResult = "OK" Then
                     doit = sendIt(Msg & Chr(26), "OK", "ERROR", 1)
                 End If
             End If
             Dim pos As Integer
             pos = InStr(mResult, "OK")
-            ' doit is True for any matched reply, error text included, so True here means the last
-            ' step got an answer.
-            If doit Or pos > 0 Then
+            ' doit is True for any matched reply, error text included, so the send succeeded only
+            ' when the last step's reply was also the OK.
+            If doit And pos > 0 Then
                 SendSMS = True
             Else
                 SendSMS = False
             End If
+            If blnSonyEricsson Then sendIt("AT+CMGF=1" & Chr(13) & Chr(10), "OK", "ERROR", 1)
 
             Application.DoEvents()
 
@@ -483,6 +487,7 @@ Public Class SMSClass
             fRunFun = ""
         Catch ex As Exception
             flastErrorMessage = Err.Description
+            fRunFun = ""
         End Try
     End Sub
 
@@ -609,6 +614,7 @@ Public Class SMSClass
 
         Catch ex As Exception
             flastErrorMessage = Err.Description
+            fRunFun = ""
         End Try
     End Sub
 
@@ -744,19 +750,20 @@ Public Class SMSClass
                     If InStr(benu, mOK) > 0 Then
                         ' Each match sleeps 300 ms on the event thread before signalling, so
                         ' sendIt returns at least that long after the reply. mResult ends up as
-                        ' "OK", "ERR", or the raw chunk.
+                        ' "OK", "ERR", or the raw chunk, set before doit: SendSMS reads it as soon
+                        ' as sendIt returns.
                         Thread.Sleep(300)
-                        doit = True
                         mResult = "OK"
+                        doit = True
                     ElseIf InStr(benu, mErr) > 0 Then
                         Thread.Sleep(300)
-                        doit = True
                         mResult = "ERR"
+                        doit = True
 
                     ElseIf InStr(benu, ">") > 0 Then
                         Thread.Sleep(300)
-                        doit = True
                         mResult = benu
+                        doit = True
 
                     Else
                         Thread.Sleep(300)
@@ -892,17 +899,18 @@ Public Class SMSClass
                 pMsg = ConvToblinkhex(pMsg)
                 UDLGTH = hex2(Len(pMsg) * 2)
             Else
+                ' With 7-bit coding the length counts characters (septets), not the octets that
+                ' they pack into: "hi" gives "02".
+                UDLGTH = hex2(Len(pMsg))
                 pMsg = ConvToHex(pMsg)
-                ' pMsg is hex here, so half its length is the octet count: "E834" gives "02".
-                UDLGTH = hex2(Len(pMsg) / 2)
             End If
 
 
             UserData = hex2(gComport)
 
-            ' hex2(Len(RecipientNo)) counts the swapped string, F pad included: "12345" becomes
-            ' "2143F5" and is counted as 06.
-            Ahoy = PDUType & TON & hex2(Len(RecipientNo)) & RecipientType & RecipientNo & "00" & DCS & UserData & UDLGTH & pMsg
+            ' The address length counts digits, so the F that pads the swapped string is left out:
+            ' "12345" becomes "2143F5" and is counted as 05.
+            Ahoy = PDUType & TON & hex2(Len(Replace(RecipientNo, "F", ""))) & RecipientType & RecipientNo & "00" & DCS & UserData & UDLGTH & pMsg
             ' plnth counts Ahoy's octets only. AT+CMGS in PDU mode takes the length without the
             ' service-centre part, which is added after measuring. The "0791" prefix is fixed, not
             ' derived from fSMSCentreNo.

@@ -67,7 +67,9 @@ Public Class ImportTests
                                                                                                                                                       import.txtSpecialChar.Text = "|"
                                                                                                                                                       import.btnImport.PerformClick()
                                                                                                                                                   End Sub))
-        Assert.Equal({New String() {"1", "9876543210", "Asha", "Hi", "Hello"}, New String() {"2", "9000000001", "Cara", "Sub", "Fixed text"}, New String() {"3", "9000000002", "Dan", "S", "Piped"}}, Rows(Main.grdCompose))
+        ' Rows left unmapped, starting at 0, stay empty.
+        Assert.Equal({"Successfuly imported 1 messages, skipped 0"}, Import(Main.btnImportFile, "Text File", fixedWidth, "Fixed Width", {{1, 11}, {0, 0}, {0, 0}, {29, 60}}, AddressOf PressImport))
+        Assert.Equal({New String() {"1", "9876543210", "Asha", "Hi", "Hello"}, New String() {"2", "9000000001", "Cara", "Sub", "Fixed text"}, New String() {"3", "9000000002", "Dan", "S", "Piped"}, New String() {"4", "9000000001", "", "", "Fixed text"}}, Rows(Main.grdCompose))
     End Sub
 
     <Fact>
@@ -92,20 +94,22 @@ Public Class ImportTests
     <Fact>
     Public Sub MessagesAreImportedFromExcelWorkbooks()
         Dim xlsx As String = Path.Combine(fFolder, "messages.xlsx")
-        WriteWorkbook(xlsx, {"9876543210", "Asha", "Hi", "From xlsx"}, {"", "Ben", "S", "By name"}, {"", "Nobody", "", "Skipped"})
+        ' Row 1 of each is a heading, which Starting Row 2 leaves out.
+        WriteWorkbook(xlsx, {"Phone", "Name", "Subject", "Message"}, {"9876543210", "Asha", "Hi", "From xlsx"}, {"", "Ben", "S", "By name"}, {"", "Nobody", "", "Skipped"})
         Dim xls As String = Path.Combine(fFolder, "messages.xls")
         Using stream As New FileStream(xls, FileMode.Create)
             Dim writer As New Global.CuteSMSManager.ExcelSDK.ExcelWriter(stream)
             writer.BeginWrite()
             For Each cell As Integer In {0, 1, 2, 3}
-                writer.WriteCell(0, cell, {"9000000003", "Eve", "X", "From xls"}(cell))
+                writer.WriteCell(0, cell, {"Phone", "Name", "Subject", "Message"}(cell))
+                writer.WriteCell(1, cell, {"9000000003", "Eve", "X", "From xls"}(cell))
             Next
             writer.EndWrite()
         End Using
         Dim sheet As Func(Of String, Action(Of Global.CuteSMSManager.ImportMessages)) = Function(name) Sub(import)
                                                                                                            import.txtSheetName.Text = name
                                                                                                            import.txtStartRow.Text = "2"
-                                                                                                           import.txtEndRow.Text = "3"
+                                                                                                           import.txtEndRow.Text = "4"
                                                                                                            import.btnImport.PerformClick()
                                                                                                        End Sub
         Assert.Equal({"Successfuly imported 2 messages, skipped 1"}, Import(Main.btnImportFile, "Excel File", xlsx, "", Messages4, sheet("Sheet1")))
@@ -117,11 +121,13 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportSettingsAreSavedAndLoadedAgain()
         Dim file As String = WriteFile("saved.txt", "")
-        Import(Main.btnImportFile, "Text File", file, "Comma", Messages4, Sub(import)
-                                                                             Type("Tabbed")
-                                                                             import.btnSaveImpSetting.PerformClick()
-                                                                             import.btnClose.PerformClick()
-                                                                         End Sub)
+        ' A settings file with a blank line, as one edited by hand may have.
+        System.IO.File.WriteAllLines(Path.Combine(ProgramFolder, "import_message.ini"), {"[Old]", "", "ImportFrom=CSV File"})
+        Assert.Empty(Import(Main.btnImportFile, "Text File", file, "Comma", Messages4, Sub(import)
+                                                                                          Type("Tabbed")
+                                                                                          import.btnSaveImpSetting.PerformClick()
+                                                                                          import.btnClose.PerformClick()
+                                                                                      End Sub))
         Dim loaded As String() = Nothing
         Import(Main.btnImportFile, "CSV File", "", "", {{0, 0}}, Sub(import)
                                                                      import.btnLoadSetting.PerformClick()
@@ -136,8 +142,9 @@ Public Class ImportTests
     <Fact>
     Public Sub ContactsAreImportedWithTheirGroup()
         Sql("delete from group_table where group_name='Club'")
-        Dim file As String = WriteFile("contacts.txt", "9000000011" & vbTab & "Zed" & vbTab & "Club", "9123456789" & vbTab & "Ben again" & vbTab & "Club")
-        Assert.Equal({"Successfuly imported 1 contacts, skipped 1"}, Import(Main.btnContactImportFile, "Text File", file, "Tab", {{1, 0}, {2, 0}, {3, 0}}, AddressOf PressImport))
+        Sql("insert into contact_table(contact_number,contact_name,group_id) values('0900000012','Yan',1)")
+        Dim file As String = WriteFile("contacts.txt", "9000000011" & vbTab & "Zed" & vbTab & "Club", "9123456789" & vbTab & "Ben again" & vbTab & "Club", "0900000012" & vbTab & "Yan again" & vbTab & "Club")
+        Assert.Equal({"Successfuly imported 1 contacts, skipped 2"}, Import(Main.btnContactImportFile, "Text File", file, "Tab", {{1, 0}, {2, 0}, {3, 0}}, AddressOf PressImport))
         Assert.Equal({CObj("Zed")}, Query("select contact_name from contact_table a, group_table b where a.group_id=b.group_id and b.group_name='Club'").ToArray())
     End Sub
 

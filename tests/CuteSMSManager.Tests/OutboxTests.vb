@@ -18,6 +18,7 @@ Public Class OutboxTests
         Assert.Equal({"9876543210"}, Rows(Main.grdOutbox).Select(Function(row) row(3)))
         Assert.Equal({CObj("9876543210")}, Query("select contact_number from outbox_table").ToArray())
         Assert.Equal({CObj("<<Delete from outbox>>Bye")}, Query("select message from delete_table where contact_number='9123456789' and status=0").ToArray())
+        Assert.Equal({CObj(New Date(2026, 12, 15))}, Query("select compose_date from delete_table where contact_number='9123456789'").ToArray())
     End Sub
 
     <Fact>

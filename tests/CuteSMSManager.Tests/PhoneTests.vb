@@ -56,9 +56,10 @@ Public Class PhoneTests
     Public Sub ConnectShowsThePhoneAndDisconnectClearsIt()
         Run(Sub() Main.lstPreference.SelectedIndex = 0)
         Assert.Empty(Click(Main.btnConnect))
-        Assert.Equal({"SIEMENS", "Net", "447785016005", "85%", "45%"}, Labels())
+        ' The signal is the first number of +CSQ, 20 of 31.
+        Assert.Equal({"SIEMENS", "Net", "447785016005", "85%", "64%"}, Labels())
         Assert.True(Run(Function() Main.picConnect.Visible And Not Main.picNotConnect.Visible))
-        Assert.Equal({36, 52}, Run(Function() {Main.picTowerHide.Left, Main.picBatteryHide.Left}))
+        Assert.Equal({44, 52}, Run(Function() {Main.picTowerHide.Left, Main.picBatteryHide.Left}))
         Assert.Empty(Messages(Sub() Raise(Main.picConnect, "Click")))
         Assert.Equal({"", "", "", "", ""}, Labels())
         Assert.True(Run(Function() Main.picNotConnect.Visible And Not Main.picConnect.Visible))
@@ -89,17 +90,54 @@ Public Class PhoneTests
     <Fact>
     Public Sub StartSendsTheOutboxThroughThePhone()
         Dim sent As Object = Query("select sent_items from info_table")(0)
+        ' With retries on, a row without a message, which can never be sent, goes to the deleted
+        ' items; the watchdog stops a run that would not end.
+        Sql("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('16/12/2026','9000000009','Dev','','',0)")
+        Global.CuteSMSManager.Functions.WriteINI("Outbox", "Retry", "1", Global.CuteSMSManager.Declarations.gINIFilePath)
+        Dim watchdog As Timer = Nothing
         Run(Sub()
                 Main.chkSaveSentMessage.Checked = True
                 Main.TabControl1.SelectedTab = Main.TabOutbox
+                watchdog = New Timer With {.Interval = 30000}
+                AddHandler watchdog.Tick, Sub() Raise(Main.picStop, "Click")
+                watchdog.Start()
             End Sub)
+        Dim started As Date = Now
         Assert.Empty(Messages(Sub() Raise(Main.picStart, "Click")))
-        Run(Sub() Main.chkSaveSentMessage.Checked = False)
+        Run(Sub()
+                watchdog.Dispose()
+                Main.chkSaveSentMessage.Checked = False
+            End Sub)
+        Global.CuteSMSManager.Functions.WriteINI("Outbox", "Retry", "0", Global.CuteSMSManager.Declarations.gINIFilePath)
         Assert.Empty(Query("select sno from outbox_table"))
+        Assert.Equal({CObj("")}, Query("select message from delete_table where contact_number='9000000009'").ToArray())
         Assert.Equal({CObj("Hello"), "Bye"}, Query("select message from sent_table order by sno").ToArray())
+        ' Kept at the hour it was sent, in the afternoon too.
+        Assert.InRange(CDate(Query("select sent_time from sent_table order by sno")(0)).TimeOfDay.TotalMinutes, started.TimeOfDay.TotalMinutes - 1, Now.TimeOfDay.TotalMinutes + 1)
         Assert.Equal({"9876543210,Hello-Cute sms manager", "9123456789,Bye-Cute sms manager", ""}, PhoneSent())
         Assert.Equal(CLng(sent) + 2, CLng(Query("select sent_items from info_table")(0)))
         Assert.True(Run(Function() Main.picStart.Visible And Not Main.picStop.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub ASonyEricssonIsSentAPdu()
+        Global.CuteSMSManager.Functions.WriteINI("Phone", "Manufacturer", "Sony Ericsson", fPhoneFile)
+        Sql("delete from outbox_table")
+        Sql("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('16/12/2026','98765432101','Asha','','Hello',0)")
+        Run(Sub() Main.lstPreference.SelectedIndex = 0)
+        Click(Main.btnConnect)
+        Run(Sub() Main.TabControl1.SelectedTab = Main.TabOutbox)
+        Raise(Main.picStart, "Click")
+        Dim pdu As String = PhoneSent()(0)
+        ' A Siemens again, for the tests that connect through Start alone.
+        Global.CuteSMSManager.Functions.WriteINI("Phone", "Manufacturer", "Siemens", fPhoneFile)
+        Click(Main.btnConnect)
+        Assert.Empty(Query("select sno from outbox_table"))
+        Dim sms As New Global.CuteSMSManager.SMSClass
+        ' The address length counts the 11 digits, not the F that pads them, and the text's length
+        ' counts its 22 characters, not the 20 octets that they pack into.
+        Assert.Contains("0B81" & sms.revnum("98765432101"), pdu)
+        Assert.EndsWith("16" & sms.ConvToHex("Hello-Cute sms manager"), pdu)
     End Sub
 
     <Fact>
@@ -127,6 +165,18 @@ Public Class PhoneTests
         Assert.Equal({"Phone book contacts reading will take time..." & vbNewLine & "Do you want to continue?"}, Click(Main.btnContactImportSim, DialogResult.Yes))
         Assert.Equal({CObj("9000000001"), "9000000002"}, Query("select contact_number from contact_table where group_id=1 order by contact_id").ToArray())
         Assert.Equal({"Asha", "Ben"}, Rows(Main.grdContactView).Select(Function(row) row(3)))
+    End Sub
+
+    <Fact>
+    Public Sub APhoneBookReadOnAClosedPortLeavesTheRepliesWorking()
+        Dim sms As New Global.CuteSMSManager.SMSClass
+        Assert.Equal("SIEMENS", Run(Function()
+                                        sms.ReadPhoneBook()
+                                        sms.Connect()
+                                        Dim maker As String = sms.GetManufacture()
+                                        sms.CloseConnection()
+                                        Return maker
+                                    End Function))
     End Sub
 
     <Fact>

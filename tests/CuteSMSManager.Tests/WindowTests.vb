@@ -26,7 +26,7 @@ Public Class WindowTests
     Public Sub ClockShowsTheTime()
         Run(Sub() Main.lblDateTime.Text = "")
         Pump(1500)
-        Assert.Contains(Run(Function() Main.lblDateTime.Text), {Format(Now.AddMinutes(-1), "dd/MM/yyyy hh:mm"), Format(Now, "dd/MM/yyyy hh:mm")})
+        Assert.Contains(Run(Function() Main.lblDateTime.Text), {Format(Now.AddMinutes(-1), "dd/MM/yyyy HH:mm"), Format(Now, "dd/MM/yyyy HH:mm")})
     End Sub
 
     <Fact>
