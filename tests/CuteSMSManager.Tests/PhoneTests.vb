@@ -92,7 +92,7 @@ Public Class PhoneTests
         Dim sent As Object = Query("select sent_items from info_table")(0)
         ' With retries on, a row without a message, which can never be sent, goes to the deleted
         ' items; the watchdog stops a run that would not end.
-        Sql("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('16/12/2026','9000000009','Dev','','',0)")
+        Sql("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('16/12/2026','9000000099','Dev','','',0)")
         Global.CuteSMSManager.Functions.WriteINI("Outbox", "Retry", "1", Global.CuteSMSManager.Declarations.gINIFilePath)
         Dim watchdog As Timer = Nothing
         Run(Sub()
@@ -110,7 +110,7 @@ Public Class PhoneTests
             End Sub)
         Global.CuteSMSManager.Functions.WriteINI("Outbox", "Retry", "0", Global.CuteSMSManager.Declarations.gINIFilePath)
         Assert.Empty(Query("select sno from outbox_table"))
-        Assert.Equal({CObj("")}, Query("select message from delete_table where contact_number='9000000009'").ToArray())
+        Assert.Equal({CObj("")}, Query("select message from delete_table where contact_number='9000000099'").ToArray())
         Assert.Equal({CObj("Hello"), "Bye"}, Query("select message from sent_table order by sno").ToArray())
         ' Kept at the hour it was sent, in the afternoon too.
         Assert.InRange(CDate(Query("select sent_time from sent_table order by sno")(0)).TimeOfDay.TotalMinutes, started.TimeOfDay.TotalMinutes - 1, Now.TimeOfDay.TotalMinutes + 1)
