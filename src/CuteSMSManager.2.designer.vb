@@ -1,4 +1,0 @@
-Partial Public Class CuteSMSManager
-    Inherits System.Windows.Forms.Form
-
-End Class

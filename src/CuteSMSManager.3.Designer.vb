@@ -1,3 +1,0 @@
-Partial Class CuteSMSManager
-    Inherits System.Windows.Forms.Form
-End Class
