@@ -11,7 +11,7 @@ Partial Public Class CuteSMSManager
         On Error GoTo btnContactImportSim_Click_Err
         Dim intStart As Integer
 
-        ' The phone-book read goes through the same sms object used for sending, so the import is
+        ' The phone-book read goes through the same SMS object used for sending, so the import is
         ' refused while sending is in progress.
         If fblnIsStartSending Then
             MsgBox("Can't perform this operation while sending outgoing messages...", MsgBoxStyle.Information, proTitle)
@@ -19,7 +19,7 @@ Partial Public Class CuteSMSManager
         End If
 
         'If no connection exit
-        If sms.IsConnected() = False Then
+        If SMS.IsConnected() = False Then
             MsgBox("There is no connection...", MsgBoxStyle.Critical, proTitle)
             Exit Sub
         End If
@@ -28,15 +28,15 @@ Partial Public Class CuteSMSManager
         retVal = MsgBox("Phone book contacts reading will take time..." & vbNewLine & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, proTitle)
         If retVal = MsgBoxResult.Yes Then
 
-            sms.ReadPhoneBook()
-            For intStart = 0 To sms.ContactCount()
+            SMS.ReadPhoneBook()
+            For intStart = 0 To SMS.ContactCount()
                 ' Entries with a blank phone number are skipped, so they never reach
                 ' contact_table.
-                If Trim(sms.GetContactDetails(intStart, SMSClass.Contact.PhoneNo)) <> "" Then
+                If Trim(SMS.GetContactDetails(intStart, SMSClass.Contact.PhoneNo)) <> "" Then
                     ' Apostrophes are doubled so names like O'Neil do not end the SQL string
                     ' early. Every imported contact goes into group_id 1, the group that
                     ' btnGroupDelete_Click refuses to delete.
-                    cnOpen.Execute("insert into contact_table (contact_number,contact_name,group_id) values('" & Replace(Trim(sms.GetContactDetails(intStart, SMSClass.Contact.PhoneNo)), "'", "''") & "','" & Replace(Trim(sms.GetContactDetails(intStart, SMSClass.Contact.Name)), "'", "''") & "',1)")
+                    cnOpen.Execute("insert into contact_table (contact_number,contact_name,group_id) values('" & Replace(Trim(SMS.GetContactDetails(intStart, SMSClass.Contact.PhoneNo)), "'", "''") & "','" & Replace(Trim(SMS.GetContactDetails(intStart, SMSClass.Contact.Name)), "'", "''") & "',1)")
                 End If
             Next intStart
 
@@ -85,8 +85,8 @@ txtBrowse_Click_Err:
         On Error GoTo StartConnection_Err
 
         ' Any open connection is closed first so the port chosen in cboPort takes effect.
-        If sms.IsConnected() Then
-            sms.CloseConnection()
+        If SMS.IsConnected() Then
+            SMS.CloseConnection()
         End If
 
         WriteINI("General", "Port", cboPort.Text, gINIFilePath, "COM1")
@@ -96,7 +96,7 @@ txtBrowse_Click_Err:
         strPort = ReadINI("General", "Port", gINIFilePath, "COM1") & "                     "
         strPort = Trim(strPort.Substring(0, InStr(strPort, " ")))
 
-        sms.PortName = strPort
+        SMS.PortName = strPort
         ' The labels are cleared before connecting, so a failed connect leaves them empty.
         ' AlignTower and AlignBattery then show zero.
         lblBatteryLevel.Text = ""
@@ -105,12 +105,12 @@ txtBrowse_Click_Err:
         lblServiceProvider.Text = ""
         lblSignalStrength.Text = ""
 
-        If sms.Connect() Then
-            lblManufacturer.Text = sms.GetManufacture()
-            lblServiceProvider.Text = sms.GetServiceProvider()
-            lblSMSCenter.Text = sms.GetSmsCenterNo
-            lblBatteryLevel.Text = sms.GetBatteryLevel()
-            lblSignalStrength.Text = sms.GetSignalStrength()
+        If SMS.Connect() Then
+            lblManufacturer.Text = SMS.GetManufacture()
+            lblServiceProvider.Text = SMS.GetServiceProvider()
+            lblSMSCenter.Text = SMS.GetSmsCenterNo
+            lblBatteryLevel.Text = SMS.GetBatteryLevel()
+            lblSignalStrength.Text = SMS.GetSignalStrength()
             ' Lets the filled labels repaint before the connect icons swap.
             Application.DoEvents()
             picConnect.Visible = True
@@ -118,7 +118,7 @@ txtBrowse_Click_Err:
         Else
             picConnect.Visible = False
             picNotConnect.Visible = True
-            MsgBox(sms.GetLastError(), MsgBoxStyle.Critical, proTitle)
+            MsgBox(SMS.GetLastError(), MsgBoxStyle.Critical, proTitle)
         End If
 
         'Show the signal strength
@@ -205,7 +205,7 @@ AlignBattery_Err:
     Private Sub picConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picConnect.Click
         picNotConnect.Visible = True
         picConnect.Visible = False
-        sms.CloseConnection()
+        SMS.CloseConnection()
         lblBatteryLevel.Text = ""
         lblSMSCenter.Text = ""
         lblManufacturer.Text = ""
@@ -414,7 +414,7 @@ grdTemplate_DoubleClick_Err:
         Timer1.Enabled = False
         If chkAutoConnect.Checked Then
             StartConnection()
-            If sms.IsConnected Then
+            If SMS.IsConnected Then
                 ' Automatic sending starts only after the connection succeeded.
                 If chkAutoSending.Checked Then
                     SendingMessage()
