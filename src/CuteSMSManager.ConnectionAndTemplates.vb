@@ -56,8 +56,8 @@ btnContactImportSim_Click_Err:
         Next number
     End Sub
 
-    Private Sub txtBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBrowse.Click
-        On Error GoTo txtBrowse_Click_Err
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
+        On Error GoTo btnBrowse_Click_Err
         Dim browser As FolderBrowserDialog = New FolderBrowserDialog
         With browser
             .Description = "Please select a folder"
@@ -70,7 +70,7 @@ btnContactImportSim_Click_Err:
             End If
         End With
         Exit Sub
-txtBrowse_Click_Err:
+btnBrowse_Click_Err:
         MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : txtBrowse_Click" & vbNewLine & "Module name : CuteSMSManager", proTitle)
     End Sub
 
@@ -362,7 +362,7 @@ grdTemplate_DoubleClick_Err:
         obj.ShowDialog()
     End Sub
 
-    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
+    Private Sub btnOutboxPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutboxPrint.Click
         Dim obj As PrintPreview = New PrintPreview()
         obj.LoadGrid(grdOutbox)
         obj.ApplyPrintAttributes()

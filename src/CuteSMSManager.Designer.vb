@@ -133,8 +133,8 @@ Partial Class CuteSMSManager
         Me.OutboxRetry = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.btnOutboxRefresh = New System.Windows.Forms.Button()
         Me.btnOutboxDelete = New System.Windows.Forms.Button()
-        Me.Button20 = New System.Windows.Forms.Button()
-        Me.btnExport1 = New System.Windows.Forms.Button()
+        Me.btnOutboxPrint = New System.Windows.Forms.Button()
+        Me.btnOutboxExport = New System.Windows.Forms.Button()
         Me.pnlGroup = New System.Windows.Forms.Panel()
         Me.txtGroup = New System.Windows.Forms.TextBox()
         Me.lstGroup = New System.Windows.Forms.ListBox()
@@ -161,7 +161,7 @@ Partial Class CuteSMSManager
         Me.btnContactSearch = New System.Windows.Forms.Button()
         Me.btnContactDelete = New System.Windows.Forms.Button()
         Me.btnContactPrint = New System.Windows.Forms.Button()
-        Me.btnExport2 = New System.Windows.Forms.Button()
+        Me.btnContactExport = New System.Windows.Forms.Button()
         Me.btnContactImportFile = New System.Windows.Forms.Button()
         Me.btnContactImportSim = New System.Windows.Forms.Button()
         Me.Label38 = New System.Windows.Forms.Label()
@@ -179,7 +179,7 @@ Partial Class CuteSMSManager
         Me.InboxMessage = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.btnInboxDelete = New System.Windows.Forms.Button()
         Me.btnInboxPrint = New System.Windows.Forms.Button()
-        Me.btnExport3 = New System.Windows.Forms.Button()
+        Me.btnInboxExport = New System.Windows.Forms.Button()
         Me.grdTemplate = New System.Windows.Forms.DataGridView()
         Me.TemplateSno = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TemplateSno2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -190,7 +190,7 @@ Partial Class CuteSMSManager
         Me.btnDeleteTemplate = New System.Windows.Forms.Button()
         Me.btnTemplateRefresh = New System.Windows.Forms.Button()
         Me.btnPrintTemplate = New System.Windows.Forms.Button()
-        Me.btnExport4 = New System.Windows.Forms.Button()
+        Me.btnTemplateExport = New System.Windows.Forms.Button()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtSentFrom = New System.Windows.Forms.TextBox()
         Me.Label8 = New System.Windows.Forms.Label()
@@ -207,7 +207,7 @@ Partial Class CuteSMSManager
         Me.SentStatus = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.btnSentItemDelete = New System.Windows.Forms.Button()
         Me.btnSendItemPrint = New System.Windows.Forms.Button()
-        Me.btnExport5 = New System.Windows.Forms.Button()
+        Me.btnSentItemExport = New System.Windows.Forms.Button()
         Me.grdDelete = New System.Windows.Forms.DataGridView()
         Me.DeleteAutoNumber = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DeleteSNo = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -220,7 +220,7 @@ Partial Class CuteSMSManager
         Me.btnDeleteDeleteAll = New System.Windows.Forms.Button()
         Me.btnDeleteRefresh = New System.Windows.Forms.Button()
         Me.btnDeletePrint = New System.Windows.Forms.Button()
-        Me.btnExport6 = New System.Windows.Forms.Button()
+        Me.btnDeleteExport = New System.Windows.Forms.Button()
         Me.lstPreference = New System.Windows.Forms.ListBox()
         Me.btnSaveSettings = New System.Windows.Forms.Button()
         Me.pnlGeneral = New System.Windows.Forms.Panel()
@@ -257,7 +257,7 @@ Partial Class CuteSMSManager
         Me.rbMySQL = New System.Windows.Forms.RadioButton()
         Me.Label33 = New System.Windows.Forms.Label()
         Me.txtDataPath = New System.Windows.Forms.TextBox()
-        Me.txtBrowse = New System.Windows.Forms.Button()
+        Me.btnBrowse = New System.Windows.Forms.Button()
         Me.Label34 = New System.Windows.Forms.Label()
         Me.txtServer = New System.Windows.Forms.TextBox()
         Me.Label35 = New System.Windows.Forms.Label()
@@ -291,7 +291,7 @@ Partial Class CuteSMSManager
         Me.Label22 = New System.Windows.Forms.Label()
         Me.txtRegisterKey = New System.Windows.Forms.TextBox()
         Me.btnRegister = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnRegisterClose = New System.Windows.Forms.Button()
         Me.Label29 = New System.Windows.Forms.Label()
         Me.txtRegisterTo = New System.Windows.Forms.TextBox()
         Me.Label30 = New System.Windows.Forms.Label()
@@ -703,8 +703,8 @@ Partial Class CuteSMSManager
         Me.TabOutbox.Controls.Add(Me.grdOutbox)
         Me.TabOutbox.Controls.Add(Me.btnOutboxRefresh)
         Me.TabOutbox.Controls.Add(Me.btnOutboxDelete)
-        Me.TabOutbox.Controls.Add(Me.Button20)
-        Me.TabOutbox.Controls.Add(Me.btnExport1)
+        Me.TabOutbox.Controls.Add(Me.btnOutboxPrint)
+        Me.TabOutbox.Controls.Add(Me.btnOutboxExport)
         Me.TabOutbox.Location = New System.Drawing.Point(4, 22)
         Me.TabOutbox.Name = "TabOutbox"
         Me.TabOutbox.UseVisualStyleBackColor = True
@@ -728,7 +728,7 @@ Partial Class CuteSMSManager
         Me.TabContact.Controls.Add(Me.btnContactSearch)
         Me.TabContact.Controls.Add(Me.btnContactDelete)
         Me.TabContact.Controls.Add(Me.btnContactPrint)
-        Me.TabContact.Controls.Add(Me.btnExport2)
+        Me.TabContact.Controls.Add(Me.btnContactExport)
         Me.TabContact.Controls.Add(Me.btnContactImportFile)
         Me.TabContact.Controls.Add(Me.btnContactImportSim)
         Me.TabContact.Location = New System.Drawing.Point(4, 22)
@@ -747,7 +747,7 @@ Partial Class CuteSMSManager
         Me.TabInbox.Controls.Add(Me.grdInbox)
         Me.TabInbox.Controls.Add(Me.btnInboxDelete)
         Me.TabInbox.Controls.Add(Me.btnInboxPrint)
-        Me.TabInbox.Controls.Add(Me.btnExport3)
+        Me.TabInbox.Controls.Add(Me.btnInboxExport)
         Me.TabInbox.Location = New System.Drawing.Point(4, 22)
         Me.TabInbox.Name = "TabInbox"
         Me.TabInbox.UseVisualStyleBackColor = True
@@ -762,7 +762,7 @@ Partial Class CuteSMSManager
         Me.TabTemplate.Controls.Add(Me.btnDeleteTemplate)
         Me.TabTemplate.Controls.Add(Me.btnTemplateRefresh)
         Me.TabTemplate.Controls.Add(Me.btnPrintTemplate)
-        Me.TabTemplate.Controls.Add(Me.btnExport4)
+        Me.TabTemplate.Controls.Add(Me.btnTemplateExport)
         Me.TabTemplate.Location = New System.Drawing.Point(4, 22)
         Me.TabTemplate.Name = "TabTemplate"
         Me.TabTemplate.UseVisualStyleBackColor = True
@@ -778,7 +778,7 @@ Partial Class CuteSMSManager
         Me.TabSentItems.Controls.Add(Me.grdSentItem)
         Me.TabSentItems.Controls.Add(Me.btnSentItemDelete)
         Me.TabSentItems.Controls.Add(Me.btnSendItemPrint)
-        Me.TabSentItems.Controls.Add(Me.btnExport5)
+        Me.TabSentItems.Controls.Add(Me.btnSentItemExport)
         Me.TabSentItems.Location = New System.Drawing.Point(4, 22)
         Me.TabSentItems.Name = "TabSentItems"
         Me.TabSentItems.UseVisualStyleBackColor = True
@@ -791,7 +791,7 @@ Partial Class CuteSMSManager
         Me.TabDeleteItems.Controls.Add(Me.btnDeleteDeleteAll)
         Me.TabDeleteItems.Controls.Add(Me.btnDeleteRefresh)
         Me.TabDeleteItems.Controls.Add(Me.btnDeletePrint)
-        Me.TabDeleteItems.Controls.Add(Me.btnExport6)
+        Me.TabDeleteItems.Controls.Add(Me.btnDeleteExport)
         Me.TabDeleteItems.Location = New System.Drawing.Point(4, 22)
         Me.TabDeleteItems.Name = "TabDeleteItems"
         Me.TabDeleteItems.UseVisualStyleBackColor = True
@@ -1417,23 +1417,23 @@ Partial Class CuteSMSManager
         Me.btnOutboxDelete.Text = "Delete"
         Me.btnOutboxDelete.TabIndex = 2
         '
-        'Button20
+        'btnOutboxPrint
         '
-        Me.Button20.Location = New System.Drawing.Point(220, 414)
-        Me.Button20.Name = "Button20"
-        Me.Button20.Size = New System.Drawing.Size(100, 25)
-        Me.Button20.UseVisualStyleBackColor = True
-        Me.Button20.Text = "Print"
-        Me.Button20.TabIndex = 3
+        Me.btnOutboxPrint.Location = New System.Drawing.Point(220, 414)
+        Me.btnOutboxPrint.Name = "btnOutboxPrint"
+        Me.btnOutboxPrint.Size = New System.Drawing.Size(100, 25)
+        Me.btnOutboxPrint.UseVisualStyleBackColor = True
+        Me.btnOutboxPrint.Text = "Print"
+        Me.btnOutboxPrint.TabIndex = 3
         '
-        'btnExport1
+        'btnOutboxExport
         '
-        Me.btnExport1.Location = New System.Drawing.Point(326, 414)
-        Me.btnExport1.Name = "btnExport1"
-        Me.btnExport1.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport1.UseVisualStyleBackColor = True
-        Me.btnExport1.Text = "Export"
-        Me.btnExport1.TabIndex = 4
+        Me.btnOutboxExport.Location = New System.Drawing.Point(326, 414)
+        Me.btnOutboxExport.Name = "btnOutboxExport"
+        Me.btnOutboxExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnOutboxExport.UseVisualStyleBackColor = True
+        Me.btnOutboxExport.Text = "Export"
+        Me.btnOutboxExport.TabIndex = 4
         '
         'pnlGroup
         '
@@ -1645,14 +1645,14 @@ Partial Class CuteSMSManager
         Me.btnContactPrint.Text = "Print"
         Me.btnContactPrint.TabIndex = 15
         '
-        'btnExport2
+        'btnContactExport
         '
-        Me.btnExport2.Location = New System.Drawing.Point(220, 414)
-        Me.btnExport2.Name = "btnExport2"
-        Me.btnExport2.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport2.UseVisualStyleBackColor = True
-        Me.btnExport2.Text = "Export"
-        Me.btnExport2.TabIndex = 16
+        Me.btnContactExport.Location = New System.Drawing.Point(220, 414)
+        Me.btnContactExport.Name = "btnContactExport"
+        Me.btnContactExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnContactExport.UseVisualStyleBackColor = True
+        Me.btnContactExport.Text = "Export"
+        Me.btnContactExport.TabIndex = 16
         '
         'btnContactImportFile
         '
@@ -1785,14 +1785,14 @@ Partial Class CuteSMSManager
         Me.btnInboxPrint.Text = "Print"
         Me.btnInboxPrint.TabIndex = 8
         '
-        'btnExport3
+        'btnInboxExport
         '
-        Me.btnExport3.Location = New System.Drawing.Point(220, 414)
-        Me.btnExport3.Name = "btnExport3"
-        Me.btnExport3.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport3.UseVisualStyleBackColor = True
-        Me.btnExport3.Text = "Export"
-        Me.btnExport3.TabIndex = 9
+        Me.btnInboxExport.Location = New System.Drawing.Point(220, 414)
+        Me.btnInboxExport.Name = "btnInboxExport"
+        Me.btnInboxExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnInboxExport.UseVisualStyleBackColor = True
+        Me.btnInboxExport.Text = "Export"
+        Me.btnInboxExport.TabIndex = 9
         '
         'grdTemplate
         '
@@ -1875,14 +1875,14 @@ Partial Class CuteSMSManager
         Me.btnPrintTemplate.Text = "Print"
         Me.btnPrintTemplate.TabIndex = 6
         '
-        'btnExport4
+        'btnTemplateExport
         '
-        Me.btnExport4.Location = New System.Drawing.Point(326, 414)
-        Me.btnExport4.Name = "btnExport4"
-        Me.btnExport4.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport4.UseVisualStyleBackColor = True
-        Me.btnExport4.Text = "Export"
-        Me.btnExport4.TabIndex = 7
+        Me.btnTemplateExport.Location = New System.Drawing.Point(326, 414)
+        Me.btnTemplateExport.Name = "btnTemplateExport"
+        Me.btnTemplateExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnTemplateExport.UseVisualStyleBackColor = True
+        Me.btnTemplateExport.Text = "Export"
+        Me.btnTemplateExport.TabIndex = 7
         '
         'Label2
         '
@@ -2001,14 +2001,14 @@ Partial Class CuteSMSManager
         Me.btnSendItemPrint.Text = "Print"
         Me.btnSendItemPrint.TabIndex = 7
         '
-        'btnExport5
+        'btnSentItemExport
         '
-        Me.btnExport5.Location = New System.Drawing.Point(220, 414)
-        Me.btnExport5.Name = "btnExport5"
-        Me.btnExport5.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport5.UseVisualStyleBackColor = True
-        Me.btnExport5.Text = "Export"
-        Me.btnExport5.TabIndex = 8
+        Me.btnSentItemExport.Location = New System.Drawing.Point(220, 414)
+        Me.btnSentItemExport.Name = "btnSentItemExport"
+        Me.btnSentItemExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnSentItemExport.UseVisualStyleBackColor = True
+        Me.btnSentItemExport.Text = "Export"
+        Me.btnSentItemExport.TabIndex = 8
         '
         'grdDelete
         '
@@ -2100,14 +2100,14 @@ Partial Class CuteSMSManager
         Me.btnDeletePrint.Text = "Print"
         Me.btnDeletePrint.TabIndex = 4
         '
-        'btnExport6
+        'btnDeleteExport
         '
-        Me.btnExport6.Location = New System.Drawing.Point(432, 414)
-        Me.btnExport6.Name = "btnExport6"
-        Me.btnExport6.Size = New System.Drawing.Size(100, 25)
-        Me.btnExport6.UseVisualStyleBackColor = True
-        Me.btnExport6.Text = "Export"
-        Me.btnExport6.TabIndex = 5
+        Me.btnDeleteExport.Location = New System.Drawing.Point(432, 414)
+        Me.btnDeleteExport.Name = "btnDeleteExport"
+        Me.btnDeleteExport.Size = New System.Drawing.Size(100, 25)
+        Me.btnDeleteExport.UseVisualStyleBackColor = True
+        Me.btnDeleteExport.Text = "Export"
+        Me.btnDeleteExport.TabIndex = 5
         '
         'lstPreference
         '
@@ -2378,7 +2378,7 @@ Partial Class CuteSMSManager
         Me.pnlDatabase.Controls.Add(Me.rbMySQL)
         Me.pnlDatabase.Controls.Add(Me.Label33)
         Me.pnlDatabase.Controls.Add(Me.txtDataPath)
-        Me.pnlDatabase.Controls.Add(Me.txtBrowse)
+        Me.pnlDatabase.Controls.Add(Me.btnBrowse)
         Me.pnlDatabase.Controls.Add(Me.Label34)
         Me.pnlDatabase.Controls.Add(Me.txtServer)
         Me.pnlDatabase.Controls.Add(Me.Label35)
@@ -2433,14 +2433,14 @@ Partial Class CuteSMSManager
         Me.txtDataPath.Size = New System.Drawing.Size(380, 20)
         Me.txtDataPath.TabIndex = 4
         '
-        'txtBrowse
+        'btnBrowse
         '
-        Me.txtBrowse.Location = New System.Drawing.Point(496, 37)
-        Me.txtBrowse.Name = "txtBrowse"
-        Me.txtBrowse.Size = New System.Drawing.Size(30, 23)
-        Me.txtBrowse.UseVisualStyleBackColor = True
-        Me.txtBrowse.Text = "..."
-        Me.txtBrowse.TabIndex = 5
+        Me.btnBrowse.Location = New System.Drawing.Point(496, 37)
+        Me.btnBrowse.Name = "btnBrowse"
+        Me.btnBrowse.Size = New System.Drawing.Size(30, 23)
+        Me.btnBrowse.UseVisualStyleBackColor = True
+        Me.btnBrowse.Text = "..."
+        Me.btnBrowse.TabIndex = 5
         '
         'Label34
         '
@@ -2648,7 +2648,7 @@ Partial Class CuteSMSManager
         Me.pnlRegister.Controls.Add(Me.Label22)
         Me.pnlRegister.Controls.Add(Me.txtRegisterKey)
         Me.pnlRegister.Controls.Add(Me.btnRegister)
-        Me.pnlRegister.Controls.Add(Me.Button1)
+        Me.pnlRegister.Controls.Add(Me.btnRegisterClose)
         Me.pnlRegister.Location = New System.Drawing.Point(498, 245)
         Me.pnlRegister.Name = "pnlRegister"
         Me.pnlRegister.Size = New System.Drawing.Size(270, 170)
@@ -2710,14 +2710,14 @@ Partial Class CuteSMSManager
         Me.btnRegister.Text = "Register"
         Me.btnRegister.TabIndex = 6
         '
-        'Button1
+        'btnRegisterClose
         '
-        Me.Button1.Location = New System.Drawing.Point(170, 95)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(90, 25)
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Text = "Close"
-        Me.Button1.TabIndex = 7
+        Me.btnRegisterClose.Location = New System.Drawing.Point(170, 95)
+        Me.btnRegisterClose.Name = "btnRegisterClose"
+        Me.btnRegisterClose.Size = New System.Drawing.Size(90, 25)
+        Me.btnRegisterClose.UseVisualStyleBackColor = True
+        Me.btnRegisterClose.Text = "Close"
+        Me.btnRegisterClose.TabIndex = 7
         '
         'Label29
         '
@@ -3021,9 +3021,9 @@ Partial Class CuteSMSManager
     Friend WithEvents cboGroup As System.Windows.Forms.ComboBox
     Friend WithEvents btnAddMessage As System.Windows.Forms.Button
     Friend WithEvents btnOutboxDelete As System.Windows.Forms.Button
-    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents btnOutboxPrint As System.Windows.Forms.Button
     Friend WithEvents btnSaveSettings As System.Windows.Forms.Button
-    Friend WithEvents txtBrowse As System.Windows.Forms.Button
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
     Friend WithEvents txtDataPath As System.Windows.Forms.TextBox
     Friend WithEvents btnDeleteCompose As System.Windows.Forms.Button
     Friend WithEvents btnGroupShow As System.Windows.Forms.Button
@@ -3219,7 +3219,7 @@ Partial Class CuteSMSManager
     Friend WithEvents txtRegisteredCode As System.Windows.Forms.TextBox
     Friend WithEvents Label66 As System.Windows.Forms.Label
     Friend WithEvents txtRegisterCode As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnRegisterClose As System.Windows.Forms.Button
     Friend WithEvents Label67 As System.Windows.Forms.Label
     Friend WithEvents btnContactSearch As System.Windows.Forms.Button
     Friend WithEvents chkSaveSentMessage As System.Windows.Forms.CheckBox
@@ -3247,12 +3247,12 @@ Partial Class CuteSMSManager
     Friend WithEvents OutboxStatus As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents OutboxRetry As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents btnExport1 As System.Windows.Forms.Button
-    Friend WithEvents btnExport2 As System.Windows.Forms.Button
-    Friend WithEvents btnExport3 As System.Windows.Forms.Button
-    Friend WithEvents btnExport4 As System.Windows.Forms.Button
-    Friend WithEvents btnExport5 As System.Windows.Forms.Button
-    Friend WithEvents btnExport6 As System.Windows.Forms.Button
+    Friend WithEvents btnOutboxExport As System.Windows.Forms.Button
+    Friend WithEvents btnContactExport As System.Windows.Forms.Button
+    Friend WithEvents btnInboxExport As System.Windows.Forms.Button
+    Friend WithEvents btnTemplateExport As System.Windows.Forms.Button
+    Friend WithEvents btnSentItemExport As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteExport As System.Windows.Forms.Button
     Friend WithEvents grdDevices As System.Windows.Forms.DataGridView
     Friend WithEvents btnRefreshDevice As System.Windows.Forms.Button
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn

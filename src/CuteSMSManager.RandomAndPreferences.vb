@@ -17,7 +17,7 @@ Partial Public Class CuteSMSManager
         End If
     End Sub
 
-    Private Sub btnInboxTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInboxTo.Leave
+    Private Sub txtInboxTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInboxTo.Leave
         txtInboxTo.Text = SetDate(txtInboxTo.Text)
     End Sub
     Private Sub txtSentTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSentTo.Leave
@@ -230,7 +230,7 @@ Partial Public Class CuteSMSManager
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnRegisterClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRegisterClose.Click
         pnlRegister.Visible = False
     End Sub
 
@@ -274,27 +274,27 @@ Partial Public Class CuteSMSManager
         End Try
     End Sub
 
-    Private Sub btnExport1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport1.Click
+    Private Sub btnOutboxExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOutboxExport.Click
         ExportExcel(grdOutbox)
     End Sub
 
-    Private Sub btnExport2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport2.Click
+    Private Sub btnContactExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnContactExport.Click
         ExportExcel(grdContactView)
     End Sub
 
-    Private Sub btnExport3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport3.Click
+    Private Sub btnInboxExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInboxExport.Click
         ExportExcel(grdInbox)
     End Sub
 
-    Private Sub btnExport4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport4.Click
+    Private Sub btnTemplateExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTemplateExport.Click
         ExportExcel(grdTemplate)
     End Sub
 
-    Private Sub btnExport5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport5.Click
+    Private Sub btnSentItemExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSentItemExport.Click
         ExportExcel(grdSentItem)
     End Sub
 
-    Private Sub btnExport6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport6.Click
+    Private Sub btnDeleteExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteExport.Click
         ExportExcel(grdDelete)
     End Sub
 

@@ -109,7 +109,7 @@ Public Class ContactTests
 
     <Fact>
     Public Sub ContactsAreExported()
-        Dim sheet As List(Of String()) = Export(Main.btnExport2)
+        Dim sheet As List(Of String()) = Export(Main.btnContactExport)
         ' The grid's new-entry row is written too, as an empty row.
         Assert.Equal({New String() {"S.No", "Phone Number", "Name", "Group"}, New String() {"1", "9876543210", "Asha", "Friends"}, New String() {"", "", "", ""}}, sheet)
     End Sub

@@ -87,8 +87,8 @@ Public Class HistoryTests
     Public Sub SentAndDeletedItemsArePrintedAndExported()
         Assert.Equal({"", "List of Sent Items", "1"}, Print(Main.btnSendItemPrint))
         Assert.Equal({"", "List of Delete Items", "1"}, Print(Main.btnDeletePrint))
-        Assert.Equal({"S.No", "Date", "Phone Number", "Name", "Subject", "Message", "Status"}, Export(Main.btnExport5)(0))
-        Assert.Equal({"1", "15/12/2026", "9000000009", "Dev", "S", "Gone"}, Export(Main.btnExport6)(1))
+        Assert.Equal({"S.No", "Date", "Phone Number", "Name", "Subject", "Message", "Status"}, Export(Main.btnSentItemExport)(0))
+        Assert.Equal({"1", "15/12/2026", "9000000009", "Dev", "S", "Gone"}, Export(Main.btnDeleteExport)(1))
     End Sub
 
     <Fact>

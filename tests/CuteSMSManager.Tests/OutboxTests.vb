@@ -23,12 +23,12 @@ Public Class OutboxTests
 
     <Fact>
     Public Sub OutboxIsPrinted()
-        Assert.Equal({"", "List of Outbox Items", "1"}, Print(Main.Button20))
+        Assert.Equal({"", "List of Outbox Items", "1"}, Print(Main.btnOutboxPrint))
     End Sub
 
     <Fact>
     Public Sub OutboxIsExported()
-        Dim sheet As List(Of String()) = Export(Main.btnExport1)
+        Dim sheet As List(Of String()) = Export(Main.btnOutboxExport)
         Assert.Equal({"S.No", "Date", "Phone Number", "Name", "Subject", "Message", "Status", "Retry"}, sheet(0))
         Assert.Equal({"1", "15/12/2026", "9123456789", "Ben", "", "Bye", "", "0"}, sheet(1))
         Assert.Equal(4, sheet.Count)

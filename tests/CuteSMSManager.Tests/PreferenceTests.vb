@@ -80,7 +80,7 @@ Public Class PreferenceTests
                              title = dialog.Text
                              dialog.DialogResult = DialogResult.Cancel
                          End Sub)
-        Click(Main.txtBrowse)
+        Click(Main.btnBrowse)
         Assert.NotNull(title)
         Assert.Equal("kept", Run(Function() Main.txtDataPath.Text))
     End Sub

@@ -45,6 +45,6 @@ Public Class TemplateTests
     <Fact>
     Public Sub TemplatesArePrintedAndExported()
         Assert.Equal({"", "List of Message Templates", "1"}, Print(Main.btnPrintTemplate))
-        Assert.Equal({New String() {"S.No", "Template"}, New String() {"1", "Meet at five"}, New String() {"", ""}}, Export(Main.btnExport4))
+        Assert.Equal({New String() {"S.No", "Template"}, New String() {"1", "Meet at five"}, New String() {"", ""}}, Export(Main.btnTemplateExport))
     End Sub
 End Class
