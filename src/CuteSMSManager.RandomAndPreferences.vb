@@ -235,13 +235,13 @@ Partial Public Class CuteSMSManager
     End Sub
 
     Private Sub btnContactSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnContactSearch.Click
-        Dim ax As String
-        ax = InputBox("Please input some charactor like contact name or contact number...", proTitle)
+        Dim strSearch As String
+        strSearch = InputBox("Please input some charactor like contact name or contact number...", proTitle)
 
         ' InputBox returns an empty string on Cancel, so a cancel and a blank search are both
         ' ignored.
-        If Trim(ax) <> "" Then
-            loadContacts(ax)
+        If Trim(strSearch) <> "" Then
+            loadContacts(strSearch)
         End If
     End Sub
 

@@ -25,7 +25,7 @@ Partial Public Class CuteSMSManager
         Dim intretry As Integer
         ' New retry count for a failed row: the stored retry plus one. With Retry=3, a row stored
         ' with 2 reaches 3 on its next failure and is removed.
-        Dim intlimit As Integer
+        Dim intRetryCount As Integer
         ' Row index; rows run only to RowCount - 2, so the grid's last row is never sent.
         Dim ilngcount As Integer
 1:      If cnOpen.State <> 1 Then
@@ -34,7 +34,7 @@ Partial Public Class CuteSMSManager
 4:      End If
 5:      ilngcount = 0
 6:      rs = New ADODB.Recordset
-7:      intlimit = 0
+7:      intRetryCount = 0
 8:      intretry = ReadINI("Outbox", "Retry", gINIFilePath, 0)
 9:      TmpMobile = 0
 10:     TmpMessage = 0
@@ -110,22 +110,22 @@ Partial Public Class CuteSMSManager
 65:                     Else
 66:                         grdOutbox.Item(7, ilngcount).Value = "Error"
 67:                         If intretry > 0 Then
-68:                             intlimit = 0
+68:                             intRetryCount = 0
 69:                             rs.Open("select retry from outbox_table where sno=" & Val(grdOutbox.Item(0, ilngcount).Value), cnOpen, CursorTypeEnum.adOpenStatic)
 70:                             If rs.EOF = False Then
-71:                                 intlimit = rs("retry").Value + 1
+71:                                 intRetryCount = rs("retry").Value + 1
 72:                             Else
-73:                                 intlimit = intlimit + 1
+73:                                 intRetryCount = intRetryCount + 1
 74:                             End If
 75:                             rs.Close()
-76:                             If intlimit >= intretry Then
-77:                                 grdOutbox.Item(8, ilngcount).Value = intlimit & "(Deleted)"
-78:                                 cnOpen.Execute("update outbox_table set message='<<Not send this message(Retry-" & intlimit & ")>>" & Replace(Trim(grdOutbox.Item(6, ilngcount).Value), "'", "''") & "' where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
+76:                             If intRetryCount >= intretry Then
+77:                                 grdOutbox.Item(8, ilngcount).Value = intRetryCount & "(Deleted)"
+78:                                 cnOpen.Execute("update outbox_table set message='<<Not send this message(Retry-" & intRetryCount & ")>>" & Replace(Trim(grdOutbox.Item(6, ilngcount).Value), "'", "''") & "' where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
 79:                                 DeleteRecord(Val(grdOutbox.Item(0, ilngcount).Value), DeleteType.Outbox)
 80:                                 cnOpen.Execute("delete from outbox_table where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
 81:                                 cnOpen.Execute("update info_table set unsent_items=unsent_items+1")
 82:                             Else
-83:                                 cnOpen.Execute("update outbox_table set retry=" & intlimit & " where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
+83:                                 cnOpen.Execute("update outbox_table set retry=" & intRetryCount & " where sno=" & Val(grdOutbox.Item(0, ilngcount).Value))
 84:                             End If
 85:                         End If
 86:                     End If
@@ -228,7 +228,7 @@ Partial Public Class CuteSMSManager
 
         Dim rs As Recordset
         ' Row layout: 0 row number, 1 prefixed number, 2 contact name, 3 subject, 4 message.
-        Dim srtarray(5) As String
+        Dim strArray(5) As String
         Dim intCount As Integer
         Dim ilngPoint As Integer
         ' Stays 0 when no group name is given or the lookup yields no positive id. 0 is what
@@ -266,12 +266,12 @@ Partial Public Class CuteSMSManager
 20:         intRowCount = grdCompose.RowCount
 21:         If rbtnSingle.Checked Then
 22:             If Trim(cboToNumber.Text) <> "" Then
-23:                 srtarray(0) = intRowCount
-24:                 srtarray(1) = Trim(gAddPrefix & cboToNumber.Text)
-25:                 srtarray(2) = ""
-26:                 srtarray(3) = txtSubject.Text
-27:                 srtarray(4) = txtMessage.Text
-28:                 grdCompose.Rows.Add(srtarray)
+23:                 strArray(0) = intRowCount
+24:                 strArray(1) = Trim(gAddPrefix & cboToNumber.Text)
+25:                 strArray(2) = ""
+26:                 strArray(3) = txtSubject.Text
+27:                 strArray(4) = txtMessage.Text
+28:                 grdCompose.Rows.Add(strArray)
 29:                 intRowCount = intRowCount + 1
 30:             Else
 31:                 MsgBox("Phone number empty...", MsgBoxStyle.Information, proTitle)
@@ -286,12 +286,12 @@ Partial Public Class CuteSMSManager
 40:                     intCount = InStr(lstAllNumber.Items(ilngPoint), "-")
 41:                     strNumber = Mid(lstAllNumber.Items(ilngPoint), 1, intCount - 1)
 42:                     TmpData = TmpData & Trim(strNumber) & ","
-43:                     srtarray(0) = intRowCount
-44:                     srtarray(1) = Trim(gAddPrefix & strNumber)
-45:                     srtarray(2) = ""
-46:                     srtarray(3) = txtSubject.Text
-47:                     srtarray(4) = txtMessage.Text
-48:                     grdCompose.Rows.Add(srtarray)
+43:                     strArray(0) = intRowCount
+44:                     strArray(1) = Trim(gAddPrefix & strNumber)
+45:                     strArray(2) = ""
+46:                     strArray(3) = txtSubject.Text
+47:                     strArray(4) = txtMessage.Text
+48:                     grdCompose.Rows.Add(strArray)
 49:                     intRowCount = intRowCount + 1
 50:                 End If
 51:             Next
@@ -318,12 +318,12 @@ Partial Public Class CuteSMSManager
 71:             SQLstr = SQLstr & " and b.group_id=" & intGroupID
 72:             rs.Open(SQLstr, cnOpen, CursorTypeEnum.adOpenStatic)
 73:             While Not rs.EOF
-74:                 srtarray(0) = intRowCount
-75:                 srtarray(1) = Trim(gAddPrefix & rs("contact_number").Value)
-76:                 srtarray(2) = rs("contact_name").Value
-77:                 srtarray(3) = txtSubject.Text
-78:                 srtarray(4) = txtMessage.Text
-79:                 grdCompose.Rows.Add(srtarray)
+74:                 strArray(0) = intRowCount
+75:                 strArray(1) = Trim(gAddPrefix & rs("contact_number").Value)
+76:                 strArray(2) = rs("contact_name").Value
+77:                 strArray(3) = txtSubject.Text
+78:                 strArray(4) = txtMessage.Text
+79:                 grdCompose.Rows.Add(strArray)
 80:                 rs.MoveNext()
 81:                 intRowCount = intRowCount + 1
 82:                 Application.DoEvents()
@@ -347,12 +347,12 @@ Partial Public Class CuteSMSManager
 98:                 Call ProgressIncrement()
 99:                 Application.DoEvents()
 100:                strNumber = grdRandom.Item(1, ilngPoint).Value
-101:                srtarray(0) = intRowCount
-102:                srtarray(1) = Trim(gAddPrefix & strNumber)
-103:                srtarray(2) = ""
-104:                srtarray(3) = txtSubject.Text
-105:                srtarray(4) = txtMessage.Text
-106:                grdCompose.Rows.Add(srtarray)
+101:                strArray(0) = intRowCount
+102:                strArray(1) = Trim(gAddPrefix & strNumber)
+103:                strArray(2) = ""
+104:                strArray(3) = txtSubject.Text
+105:                strArray(4) = txtMessage.Text
+106:                grdCompose.Rows.Add(strArray)
 107:                intRowCount = intRowCount + 1
 108:            Next
 109:            Call ProgressEnd()

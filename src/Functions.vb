@@ -462,18 +462,18 @@ Module Functions
 
         'Check for Date and Month only
 
-        Dim strCurDateSep As String
+        Dim strCurYear As String
 
         If Val(strMM) >= 4 And Val(strMM) <= 12 Then
-            strCurDateSep = Year(Date.Today.Date)
+            strCurYear = Year(Date.Today.Date)
         Else
-            strCurDateSep = Year(Date.Today.Date)
+            strCurYear = Year(Date.Today.Date)
         End If
 
         'Check the Date Format
 
         strDateSeperator = "-"
-        strYY = strCurDateSep
+        strYY = strCurYear
         RevDate = Trim(strDD & strDateSeperator & strMM & strDateSeperator & strYY)
         SetDate = Trim(strDD & "/" & strMM & "/" & strYY)
 

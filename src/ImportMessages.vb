@@ -169,10 +169,10 @@ Public Class ImportMessages
         Dim PhoneColumnNo As Integer
         Dim NameColumnNo As Integer
         Dim MessageColumnNo As Integer
-        Dim ContactColumnNo As Integer
+        Dim SubjectColumnNo As Integer
         'for excel file
         Dim fieldCount As Integer
-        Dim tempGid As Integer
+        Dim SerialNo As Integer
         Dim L3 As Integer
         Dim L4 As Integer
 
@@ -265,7 +265,7 @@ Public Class ImportMessages
                     ' 3 reads Fields(2).
                     PhoneColumnNo = Val(grdColumnNos.Rows(0).Cells(1).Value) - 1
                     NameColumnNo = Val(grdColumnNos.Rows(1).Cells(1).Value) - 1
-                    ContactColumnNo = Val(grdColumnNos.Rows(2).Cells(1).Value) - 1
+                    SubjectColumnNo = Val(grdColumnNos.Rows(2).Cells(1).Value) - 1
 
                     If Val(Me.Tag) = 1 Then MessageColumnNo = Val(grdColumnNos.Rows(3).Cells(1).Value) - 1
 
@@ -284,7 +284,7 @@ Public Class ImportMessages
                     ' a field, and the fieldCount checks below leave those values empty.
                     rsExcel.Open("Select * from [" & Trim(txtSheetName.Text) & "$A" & Trim(Val(txtStartRow.Text)) & ":Z" & Trim(Val(txtEndRow.Text)) & "]", cnExcel, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
                     ' Sequence numbers continue after grdCompose.RowCount - 1.
-                    tempGid = CuteSMSManager.grdCompose.RowCount - 1
+                    SerialNo = CuteSMSManager.grdCompose.RowCount - 1
                     Me.Cursor = Cursors.WaitCursor
                     Do While Not rsExcel.EOF = True
                         fieldCount = rsExcel.Fields.Count
@@ -304,12 +304,12 @@ Public Class ImportMessages
                             If rsChk.EOF = False Then strArr(1) = Trim(rsChk.Fields(0).Value)
                             rsChk.Close()
                         End If
-                        If fieldCount > ContactColumnNo Then If IsDBNull(rsExcel.Fields(ContactColumnNo).Value.ToString) = False Then strArr(3) = rsExcel.Fields(ContactColumnNo).Value.ToString
+                        If fieldCount > SubjectColumnNo Then If IsDBNull(rsExcel.Fields(SubjectColumnNo).Value.ToString) = False Then strArr(3) = rsExcel.Fields(SubjectColumnNo).Value.ToString
                         If fieldCount > MessageColumnNo Then If IsDBNull(rsExcel.Fields(MessageColumnNo).Value.ToString) = False Then strArr(4) = rsExcel.Fields(MessageColumnNo).Value.ToString
                         If Val(Me.Tag) = 1 Then
                             If Trim(strArr(1)) <> "" And Trim(strArr(4)) <> "" Then
-                                tempGid = tempGid + 1
-                                strArr(0) = tempGid
+                                SerialNo = SerialNo + 1
+                                strArr(0) = SerialNo
                                 ' The message is cut to leave room for the footer plus one
                                 ' character. With a 20-character footer the limit is 160 - 21 =
                                 ' 139 characters, or 50 - 21 = 29 in demo mode.
@@ -331,7 +331,7 @@ Public Class ImportMessages
                             ' A contact needs only a phone. SaveContactFromImport decides whether
                             ' the row is inserted or skipped.
                             If Trim(strArr(1)) <> "" Then
-                                strArr(0) = tempGid
+                                strArr(0) = SerialNo
                                 If SaveContactFromImport(strArr) = True Then
                                     Imported = Imported + 1
                                 Else
@@ -392,12 +392,12 @@ Public Class ImportMessages
                     End If
                     PhoneColumnNo = Val(grdColumnNos.Rows(0).Cells(1).Value) - 1
                     NameColumnNo = Val(grdColumnNos.Rows(1).Cells(1).Value) - 1
-                    ContactColumnNo = Val(grdColumnNos.Rows(2).Cells(1).Value) - 1
+                    SubjectColumnNo = Val(grdColumnNos.Rows(2).Cells(1).Value) - 1
                     If Val(Me.Tag) = 1 Then MessageColumnNo = Val(grdColumnNos.Rows(3).Cells(1).Value) - 1
                     ' Lines are read one at a time. DoEvents keeps the form responsive during long
                     ' files.
                     objReader = File.OpenText(txtFilePath.Text)
-                    tempGid = CuteSMSManager.grdCompose.RowCount - 1
+                    SerialNo = CuteSMSManager.grdCompose.RowCount - 1
                     Do While objReader.Peek <> -1
                         Application.DoEvents()
                         myStr = objReader.ReadLine()
@@ -431,7 +431,7 @@ Public Class ImportMessages
                             ' empty. An unmapped column becomes -1 and is skipped.
                             If UBound(TextArr) >= PhoneColumnNo And PhoneColumnNo >= 0 Then strArr(1) = TextArr(PhoneColumnNo).ToString
                             If UBound(TextArr) >= NameColumnNo And NameColumnNo >= 0 Then strArr(2) = TextArr(NameColumnNo).ToString
-                            If UBound(TextArr) >= ContactColumnNo And ContactColumnNo >= 0 Then strArr(3) = TextArr(ContactColumnNo).ToString
+                            If UBound(TextArr) >= SubjectColumnNo And SubjectColumnNo >= 0 Then strArr(3) = TextArr(SubjectColumnNo).ToString
                             If Val(Me.Tag) = 1 Then
                                 If UBound(TextArr) >= MessageColumnNo And MessageColumnNo >= 0 Then strArr(4) = TextArr(MessageColumnNo).ToString
                             End If
@@ -448,8 +448,8 @@ Public Class ImportMessages
                                 rsChk.Close()
                             End If
                             If Trim(strArr(1).ToString) <> "" And Trim(strArr(4).ToString) <> "" Then
-                                tempGid = tempGid + 1
-                                strArr(0) = tempGid
+                                SerialNo = SerialNo + 1
+                                strArr(0) = SerialNo
                                 strArr(4) = strArr(4).ToString & "                                                                                                                                            "
                                 If gblnIsDemo = True Then
                                     strArr(4) = Trim(Mid(strArr(4).ToString, 1, 50 - (gFooter.Length + 1)))
@@ -464,8 +464,8 @@ Public Class ImportMessages
                             End If
                         ElseIf Val(Me.Tag) = 2 Then
                             If Trim(strArr(1).ToString) <> "" Then
-                                tempGid = tempGid + 1
-                                strArr(0) = tempGid
+                                SerialNo = SerialNo + 1
+                                strArr(0) = SerialNo
                                 If SaveContactFromImport(strArr) = True Then
                                     Imported = Imported + 1
                                 Else

@@ -15,7 +15,7 @@ Public Class SMSClass
     Dim doit As Boolean
     Private flblnCount As Boolean
     Private fCheckCount As Integer
-    Private fTextSystem As Boolean
+    Private fSystemTested As Boolean
     Private gReceiveData As String
     Private blnSonyEricsson As Boolean = False
     Private WithEvents Mscomm As New IO.Ports.SerialPort
@@ -105,7 +105,7 @@ Public Class SMSClass
     Function TestSystem() As Boolean
         Try
             TestSystem = sendIt("AT", "OK", "ERROR", 1)
-            fTextSystem = TestSystem
+            fSystemTested = TestSystem
 
         Catch ex As Exception
             MessageBox.Show("Error Found..." + ControlChars.NewLine + "Error No : " & Err.Number & ControlChars.NewLine & "Description :" & Err.Description & ControlChars.NewLine & "" & ControlChars.NewLine & "Line no : " & Err.Erl & ControlChars.NewLine & "Procedure name : TestSystem" & ControlChars.NewLine & "Module name : SMSClass", proTitle)
@@ -114,7 +114,7 @@ Public Class SMSClass
 
     Function GetMachineName() As String
         Try
-            If fTextSystem = False Then
+            If fSystemTested = False Then
             End If
             gReceiveData = ""
             Dim doit As Boolean = sendIt("ATI", "OK", "ERROR", 1)
@@ -881,7 +881,7 @@ Public Class SMSClass
             Dim UDLGTH As String
             Dim UserData As String
 
-            Dim Ahoy As String
+            Dim TPDU As String
 
             Dim SMSLength As Integer
             PDUType = "31"
@@ -910,16 +910,16 @@ Public Class SMSClass
 
             ' The address length counts digits, so the F that pads the swapped string is left out:
             ' "12345" becomes "2143F5" and is counted as 05.
-            Ahoy = PDUType & TON & hex2(Len(Replace(RecipientNo, "F", ""))) & RecipientType & RecipientNo & "00" & DCS & UserData & UDLGTH & pMsg
-            ' plnth counts Ahoy's octets only. AT+CMGS in PDU mode takes the length without the
+            TPDU = PDUType & TON & hex2(Len(Replace(RecipientNo, "F", ""))) & RecipientType & RecipientNo & "00" & DCS & UserData & UDLGTH & pMsg
+            ' plnth counts TPDU's octets only. AT+CMGS in PDU mode takes the length without the
             ' service-centre part, which is added after measuring. The "0791" prefix is fixed, not
             ' derived from fSMSCentreNo.
-            SMSLength = Len(Ahoy) / 2
+            SMSLength = Len(TPDU) / 2
 
-            Dim AhoyText As String
-            AhoyText = "0791" & SMSCentreNo & Ahoy
+            Dim PDUText As String
+            PDUText = "0791" & SMSCentreNo & TPDU
             plnth = SMSLength
-            Return AhoyText
+            Return PDUText
         Catch ex As Exception
             flastErrorMessage = Err.Description
         End Try
@@ -965,24 +965,25 @@ Public Class SMSClass
                 End If
                 binarystr = ""
             Next
-            Dim Ikuu As Integer = 0
+            Dim ByteIndex As Integer = 0
             Dim cntfor As Integer
-            ' The last character's leftover bits go into byte1(Ikuu) without advancing Ikuu. The
-            ' output loop runs to Ikuu inclusive to pick them up, and skips the slot when empty.
+            ' The last character's leftover bits go into byte1(ByteIndex) without advancing ByteIndex.
+            ' The output loop runs to ByteIndex inclusive to pick them up, and skips the slot when
+            ' empty.
             For x = 0 To Len(lenthvar)
                 If x <> Len(lenthvar) Then
                     If nextvalue(x + 1) & nextminusvalue(x) <> "" Then
-                        byte1(Ikuu) = nextvalue(x + 1) & nextminusvalue(x)
-                        Ikuu = Ikuu + 1
+                        byte1(ByteIndex) = nextvalue(x + 1) & nextminusvalue(x)
+                        ByteIndex = ByteIndex + 1
                     End If
                 Else
                     If nextminusvalue(x) <> "" Then
-                        byte1(Ikuu) = nextminusvalue(x)
+                        byte1(ByteIndex) = nextminusvalue(x)
                     End If
                 End If
             Next x
             pText = ""
-            For cntfor = 0 To Ikuu
+            For cntfor = 0 To ByteIndex
                 If byte1(cntfor) <> "" Then
                     pText = pText & Hex1(byte1(cntfor))
                 End If
