@@ -16,7 +16,7 @@ Partial Public Class CuteSMSManager
         ' labels, it locates the failing statement.
         Const mcConModule As String = "btnContactSave_Click"
 
-1:          If cnOpen.State <> 1 Then
+1:          If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:              MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:              Exit Sub
 4:          End If
@@ -51,7 +51,7 @@ Partial Public Class CuteSMSManager
 27:         Catch ex As Exception
 28:             MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : " & mcConModule & vbNewLine & "Module name : " & "CuteSMSManager", proTitle)
 29:         Finally
-30:             If rsData.State = 1 Then rsData.Close()
+30:             If rsData.State = ADODB.ObjectStateEnum.adStateOpen Then rsData.Close()
 31:             rsData = Nothing
 32:         End Try
     End Sub
@@ -65,7 +65,7 @@ Partial Public Class CuteSMSManager
 
         Const mcConModule As String = "GetSingleValue"
 
-1:          If cnOpen.State <> 1 Then
+1:          If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:              MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:              Exit Function
 4:          End If
@@ -81,7 +81,7 @@ Partial Public Class CuteSMSManager
 13:         Catch ex As Exception
 14:             MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : " & mcConModule & vbNewLine & "Module name : " & "CuteSMSManager", proTitle)
 15:         Finally
-16:             If rsData.State = 1 Then rsData.Close()
+16:             If rsData.State = ADODB.ObjectStateEnum.adStateOpen Then rsData.Close()
 17:             rsData = Nothing
 18:         End Try
     End Function
@@ -98,7 +98,7 @@ Partial Public Class CuteSMSManager
 
         Const mcConModule As String = "loadContacts"
 
-1:          If cnOpen.State <> 1 Then
+1:          If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:              MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:              Exit Sub
 4:          End If
@@ -162,7 +162,7 @@ Partial Public Class CuteSMSManager
 46:         Catch ex As Exception
 47:             MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : " & mcConModule & vbNewLine & "Module name : " & "CuteSMSManager", proTitle)
 48:         Finally
-49:             If rsData.State = 1 Then rsData.Close()
+49:             If rsData.State = ADODB.ObjectStateEnum.adStateOpen Then rsData.Close()
 50:             rsData = Nothing
 51:         End Try
 
@@ -303,7 +303,7 @@ Partial Public Class CuteSMSManager
 
         Const mcConModule As String = "loadOutbox"
 
-1:          If cnOpen.State <> 1 Then
+1:          If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:              MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:              Exit Sub
 4:          End If
@@ -368,7 +368,7 @@ Partial Public Class CuteSMSManager
 47:         Catch ex As Exception
 48:             MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : " & mcConModule & vbNewLine & "Module name : " & "CuteSMSManager", proTitle)
 49:         Finally
-50:             If rsData.State = 1 Then rsData.Close()
+50:             If rsData.State = ADODB.ObjectStateEnum.adStateOpen Then rsData.Close()
 51:             rsData = Nothing
 52:         End Try
     End Sub

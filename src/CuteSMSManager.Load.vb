@@ -68,14 +68,13 @@ Partial Public Class CuteSMSManager
 24:         lstPreference.SelectedIndex = 0
 
             ' ReadSettings must come before the loads below because it opens cnOpen. The loads run
-            ' only when cnOpen.State is 1 (open), so they are skipped if no database could be
-            ' opened.
+            ' only when cnOpen is open, so they are skipped if no database could be opened.
             Call ReadDevices()
 
 28:         cboCollection.Text = "General"
 29:         Call ReadSettings()
 
-30:         If cnOpen.State = 1 Then
+30:         If cnOpen.State = ADODB.ObjectStateEnum.adStateOpen Then
 31:             Call LoadGroup()
 32:             Call loadContacts("")
 33:             Call loadOutbox()
@@ -224,7 +223,7 @@ Partial Public Class CuteSMSManager
 47:             If Microsoft.VisualBasic.Right(gDatapath, 1) <> "\" Then
 48:                 gDatapath = gDatapath + "\"
 49:             End If
-50:             If cnOpen.State = 1 Then
+50:             If cnOpen.State = ADODB.ObjectStateEnum.adStateOpen Then
                     ' ADO raises an error when opening a connection that is already open, so an
                     ' earlier connection is closed first.
                     cnOpen.Close()
@@ -255,7 +254,7 @@ Partial Public Class CuteSMSManager
 71:         txtUser.Text = ReadINI("Database", "User", gINIFilePath, "")
 72:         txtPassword.Text = ReadINI("Database", "Password", gINIFilePath, "")
 73:         txtPort.Text = ReadINI("Database", "Port", gINIFilePath, "")
-74:         If cnOpen.State = 1 Then
+74:         If cnOpen.State = ADODB.ObjectStateEnum.adStateOpen Then
 75:             CheckVersion()
 76:         End If
 
@@ -277,7 +276,7 @@ Partial Public Class CuteSMSManager
 
 
 3:      version = 0
-4:      RS.Open("select version from info_table", cnOpen, 3, ADODB.LockTypeEnum.adLockUnspecified)
+4:      RS.Open("select version from info_table", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 5:      If Not RS.EOF Then
 6:          If Not IsDBNull(RS.Fields(0).Value) Then
 7:              version = Val(RS.Fields(0).Value)
@@ -339,19 +338,19 @@ Partial Public Class CuteSMSManager
     Private Sub LoadGroup()
         Dim RS As ADODB.Recordset
 
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
 
 5:      RS = New ADODB.Recordset
 6:      Try
-7:          RS.Open("select * from group_table order by group_name", cnOpen, 3, ADODB.LockTypeEnum.adLockUnspecified)
+7:          RS.Open("select * from group_table order by group_name", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
 8:          If RS.EOF Then
 9:              cnOpen.Execute("insert into group_table(group_id,group_name) values(1,'General')")
 10:             RS.Close()
-11:             RS.Open("select * from group_table order by group_name", cnOpen, 3, ADODB.LockTypeEnum.adLockUnspecified)
+11:             RS.Open("select * from group_table order by group_name", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
 12:         End If
 
@@ -376,7 +375,7 @@ Partial Public Class CuteSMSManager
 29:         MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : LoadGroup" & vbCrLf & "Module name : CuteSMSManager", proTitle)
 30:         Exit Sub
         Finally
-31:         If RS.State = 1 Then
+31:         If RS.State = ADODB.ObjectStateEnum.adStateOpen Then
                 ' Closes a recordset left open by an error part way through the load.
                 RS.Close()
             End If
@@ -410,7 +409,7 @@ Partial Public Class CuteSMSManager
 14:         MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : btnGroupSave_Click" & vbCrLf & "Module name : CuteSMSManager", proTitle)
 15:         Exit Sub
         Finally
-16:         If RS.State = 1 Then
+16:         If RS.State = ADODB.ObjectStateEnum.adStateOpen Then
                 RS.Close()
             End If
 17:         RS = Nothing

@@ -73,12 +73,12 @@ Partial Public Class CuteSMSManager
 
 #Region " loadDelete "
     ''' <summary>
-    ''' Needs an open connection (State 1). Cursor type 3 (static) is used so RecordCount is known
-    ''' up front for the progress bar. Column 0 holds sno, which the delete actions read back, and
-    ''' column 1 holds a running row number.
+    ''' Needs an open connection. A static cursor is used so RecordCount is known up front for the
+    ''' progress bar. Column 0 holds sno, which the delete actions read back, and column 1 holds a
+    ''' running row number.
     ''' </summary>
     Private Sub loadDelete()
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
@@ -90,7 +90,7 @@ Partial Public Class CuteSMSManager
 7:      ReDim pStr(7)
 8:      Try
 9:          grdDelete.Rows.Clear()
-10:         rsRead.Open("select * from delete_table order by compose_date", cnOpen, 3)
+10:         rsRead.Open("select * from delete_table order by compose_date", cnOpen, ADODB.CursorTypeEnum.adOpenStatic)
 11:         Dim pCount As Long = grdDelete.RowCount
 12:         ProgressStart("Loading data...", rsRead.RecordCount)
 13:         Do While Not rsRead.EOF
@@ -128,7 +128,7 @@ Partial Public Class CuteSMSManager
 42:         MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : loadDelete" & vbCrLf & "Module name : CuteSMSManager", proTitle)
 43:         Exit Sub
         Finally
-44:         If rsRead.State = 1 Then rsRead.Close()
+44:         If rsRead.State = ADODB.ObjectStateEnum.adStateOpen Then rsRead.Close()
 45:         rsRead = Nothing
 46:     End Try
     End Sub
@@ -141,7 +141,7 @@ Partial Public Class CuteSMSManager
     ''' null message gives blank rows rather than the previous text.
     ''' </summary>
     Private Sub loadTemplate()
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
@@ -154,7 +154,7 @@ Partial Public Class CuteSMSManager
 9:      Try
 10:         grdTemplate.Rows.Clear()
 11:         grdTemplateSelect.Rows.Clear()
-12:         rsRead.Open("select * from template_table order by message", cnOpen, 3)
+12:         rsRead.Open("select * from template_table order by message", cnOpen, ADODB.CursorTypeEnum.adOpenStatic)
 13:         Dim pCount As Long = grdTemplate.RowCount
 14:         Do While Not rsRead.EOF
 15:             pSelect(0) = ""
@@ -178,7 +178,7 @@ Partial Public Class CuteSMSManager
 31:         MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : loadTemplate" & vbCrLf & "Module name : CuteSMSManager", proTitle)
 32:         Exit Sub
         Finally
-33:         If rsRead.State = 1 Then rsRead.Close()
+33:         If rsRead.State = ADODB.ObjectStateEnum.adStateOpen Then rsRead.Close()
 34:         rsRead = Nothing
 35:     End Try
     End Sub
@@ -241,7 +241,7 @@ Partial Public Class CuteSMSManager
     ''' day number that sent_date is compared against.
     ''' </summary>
     Private Sub loadSendItem()
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
@@ -271,7 +271,7 @@ Partial Public Class CuteSMSManager
 22:             End If
 23:         End If
 24:         sSql = sSql & " order by sent_date DESC"
-25:         rsRead.Open(sSql, cnOpen, 3)
+25:         rsRead.Open(sSql, cnOpen, ADODB.CursorTypeEnum.adOpenStatic)
 26:         pCount = grdSentItem.RowCount
 27:         ProgressStart("Loading data...", rsRead.RecordCount)
 28:         Do While Not rsRead.EOF
@@ -320,7 +320,7 @@ Partial Public Class CuteSMSManager
 60:         MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : loadSendItem" & vbCrLf & "Module name : CuteSMSManager", proTitle)
 61:         Exit Sub
         Finally
-62:         If rsRead.State = 1 Then rsRead.Close()
+62:         If rsRead.State = ADODB.ObjectStateEnum.adStateOpen Then rsRead.Close()
 63:         rsRead = Nothing
 64:     End Try
     End Sub

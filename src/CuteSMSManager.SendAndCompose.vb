@@ -28,7 +28,7 @@ Partial Public Class CuteSMSManager
         Dim intRetryCount As Integer
         ' Row index; rows run only to RowCount - 2, so the grid's last row is never sent.
         Dim ilngcount As Integer
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
@@ -158,7 +158,7 @@ Partial Public Class CuteSMSManager
 99:         fblnStopCheck = False
 100:        lblSendingprogress.Text = ""
 101:        pbarSendingProgress.Value = 0
-102:        If rs.State = 1 Then rs.Close()
+102:        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 103:        rs = Nothing
 104:    End Try
     End Sub
@@ -243,7 +243,7 @@ Partial Public Class CuteSMSManager
         ' Stays empty when no contact is checked, which stops with "Select the number...".
         Dim TmpData As String
         Dim SQLstr As String
-1:      If cnOpen.State <> 1 Then
+1:      If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
 2:          MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
 3:          Exit Sub
 4:      End If
@@ -382,7 +382,7 @@ Partial Public Class CuteSMSManager
 132:    Catch ex As Exception
 133:        MessageBox.Show("Error Found..." & vbNewLine & "Error No : " & Err.Number & vbNewLine & "Description :" & Err.Description & vbNewLine & vbNewLine & "Line no : " & Err.Erl & vbNewLine & "Procedure name : btnAddMessage_Click" & vbNewLine & "Module name : CuteSMSManager", proTitle)
 134:    Finally
-135:        If rs.State = 1 Then rs.Close()
+135:        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 136:        rs = Nothing
 137:        btnAddMessage.Enabled = True
 138:    End Try

@@ -2,12 +2,11 @@ Partial Public Class CuteSMSManager
     Inherits System.Windows.Forms.Form
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        ' The base handler must run first so that m.Result holds the hit-test answer; 1 is
-        ' HTCLIENT and 2 is HTCAPTION.
+        ' The base handler must run first so that m.Result holds the hit-test answer.
         MyBase.WndProc(m)
         'Treat a click on the client area as a click on the caption so the form can be dragged
-        If m.Msg = WM_NCHITTEST AndAlso m.Result.ToInt32 = 1 Then
-            m.Result = New IntPtr(2)
+        If m.Msg = WM_NCHITTEST AndAlso m.Result.ToInt32 = HTCLIENT Then
+            m.Result = New IntPtr(HTCAPTION)
         End If
     End Sub
 
@@ -36,9 +35,8 @@ Partial Public Class CuteSMSManager
             SMS.CloseConnection()
         End If
         SMS = Nothing
-        ' A value of 1 is the ADODB open state; only an open connection is closed here, and the
-        ' reference is cleared either way.
-        If cnOpen.State = 1 Then
+        ' Only an open connection is closed here, and the reference is cleared either way.
+        If cnOpen.State = ADODB.ObjectStateEnum.adStateOpen Then
             cnOpen.Close()
         End If
         cnOpen = Nothing

@@ -118,8 +118,8 @@ Module Functions
 
     Public Sub DeleteRecord(ByVal pid As Long, ByVal pType As DeleteType)
         Dim rsDEL As ADODB.Recordset
-        ' 1 is adStateOpen. Any other state stops here without changing data.
-        If cnOpen.State <> 1 Then
+        ' Any state but open stops here without changing data.
+        If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
             MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
             Exit Sub
         End If
@@ -158,7 +158,7 @@ Module Functions
 
             MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Err.Erl & vbCrLf & "Procedure name : " & "DeleteRecord" & vbCrLf & "Module name : " & "Functions", proTitle)
         Finally
-            If rsDEL.State = 1 Then rsDEL.Close()
+            If rsDEL.State = ADODB.ObjectStateEnum.adStateOpen Then rsDEL.Close()
         End Try
     End Sub
     ''' <summary>
@@ -240,7 +240,7 @@ Module Functions
     Public Function GetorSaveGroup(ByVal pGroupName As String) As Integer
         Dim rsGroup As ADODB.Recordset
 
-        If cnOpen.State <> 1 Then
+        If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
             MsgBox("There is no active data connection...", MsgBoxStyle.Critical, proTitle)
             Exit Function
         End If

@@ -186,7 +186,7 @@ Public Class ImportMessages
         Dim TextArr() As String
         Dim intLoop1 As Integer
         Dim intLoop2 As Integer
-        If cnOpen.State <> 1 Then
+        If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
             MsgBox("There is no active data connection...", vbCritical + vbOKOnly, proTitle)
             Exit Sub
         Else
@@ -489,13 +489,13 @@ Public Class ImportMessages
             Catch objError As Exception
                 MessageBox.Show("Error Found..." & vbCrLf & "Error No : " & Err.Number & vbCrLf & "Description :" & Err.Description & vbCrLf & vbCrLf & "Line no : " & Erl() & vbCrLf & "Procedure name : btnImport_Click" & vbCrLf & "Module name : ImportMessages", proTitle)
             Finally
-                ' Finally also runs on every Exit Sub inside Try, so the cursor is restored. State
-                ' 1 is adStateOpen, so only open objects are closed.
+                ' Finally also runs on every Exit Sub inside Try, so the cursor is restored. Only open
+                ' objects are closed.
                 Me.Cursor = Cursors.Default
                 If objReader IsNot Nothing Then objReader.Close()
-                If rsExcel.State = 1 Then rsExcel.Close()
-                If rsChk.State = 1 Then rsChk.Close()
-                If cnExcel.State = 1 Then cnExcel.Close()
+                If rsExcel.State = ADODB.ObjectStateEnum.adStateOpen Then rsExcel.Close()
+                If rsChk.State = ADODB.ObjectStateEnum.adStateOpen Then rsChk.Close()
+                If cnExcel.State = ADODB.ObjectStateEnum.adStateOpen Then cnExcel.Close()
                 rsExcel = Nothing
                 rsChk = Nothing
                 cnExcel = Nothing
@@ -508,7 +508,7 @@ Public Class ImportMessages
     ''' the trimmed text that the insert stores, so "0123" is found again as '0123'.
     ''' </summary>
     Private Function SaveContactFromImport(ByVal pArray) As Boolean
-        If cnOpen.State <> 1 Then
+        If cnOpen.State <> ADODB.ObjectStateEnum.adStateOpen Then
             MsgBox("There is no active data connection...", vbCritical + vbOKOnly, proTitle)
             Exit Function
         End If
