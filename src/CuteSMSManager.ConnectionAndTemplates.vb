@@ -24,9 +24,7 @@ Partial Public Class CuteSMSManager
             Exit Sub
         End If
 
-        Dim retVal As MsgBoxResult
-        retVal = MsgBox("Phone book contacts reading will take time..." & vbNewLine & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, proTitle)
-        If retVal = MsgBoxResult.Yes Then
+        If MsgBox("Phone book contacts reading will take time..." & vbNewLine & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, proTitle) = MsgBoxResult.Yes Then
 
             SMS.ReadPhoneBook()
             For intStart = 0 To SMS.ContactCount()

@@ -38,9 +38,9 @@ Partial Public Class CuteSMSManager
 17:             If lngGroupID <= 0 Then lngGroupID = 1
 
 18:             If Not Trim(txtContactNumber.Tag) = "" Then
-19:                 cnOpen.Execute("update contact_table set contact_number='" & Replace(Trim(txtContactNumber.Text), "'", "''") & "',contact_name='" & Replace(Trim(txtContactName.Text), "'", "''") & "',group_id=" & CStr(lngGroupID) & " where contact_number='" & Replace(Trim(txtContactNumber.Tag), "'", "''") & "'")
+19:                 cnOpen.Execute("update contact_table set contact_number='" & Replace(Trim(txtContactNumber.Text), "'", "''") & "',contact_name='" & Replace(Trim(txtContactName.Text), "'", "''") & "',group_id=" & lngGroupID & " where contact_number='" & Replace(Trim(txtContactNumber.Tag), "'", "''") & "'")
 20:             Else
-21:                 cnOpen.Execute("insert into contact_table (contact_number,contact_name,group_id) values('" & Replace(Trim(txtContactNumber.Text), "'", "''") & "','" & Replace(Trim(txtContactName.Text), "'", "''") & "'," & CStr(lngGroupID) & ")")
+21:                 cnOpen.Execute("insert into contact_table (contact_number,contact_name,group_id) values('" & Replace(Trim(txtContactNumber.Text), "'", "''") & "','" & Replace(Trim(txtContactName.Text), "'", "''") & "'," & lngGroupID & ")")
 22:             End If
 
 23:             txtContactNumber.Clear()
@@ -209,7 +209,7 @@ Partial Public Class CuteSMSManager
 2:          If grdContactView.RowCount > 1 Then
 3:              If MsgBox("Are you sure delete the selected contacts?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, proTitle) = MsgBoxResult.Yes Then
 4:                  For mcsCount = grdContactView.SelectedRows.Count - 1 To 0 Step -1
-5:                      cnOpen.Execute("delete * from contact_table where contact_id=" & CStr(Val(grdContactView.Item(0, grdContactView.SelectedRows(mcsCount).Index).Value)))
+5:                      cnOpen.Execute("delete * from contact_table where contact_id=" & Val(grdContactView.Item(0, grdContactView.SelectedRows(mcsCount).Index).Value))
 6:                      grdContactView.Rows.Remove(grdContactView.SelectedRows(mcsCount))
 7:                  Next
 8:              End If

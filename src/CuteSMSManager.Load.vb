@@ -161,7 +161,7 @@ Partial Public Class CuteSMSManager
 3:          isDBConneted = False
 4:          cboPort.Text = ReadINI("General", "Port", gINIFilePath, "COM1")
 5:          txtBaud.Text = Val(ReadINI("General", "Baud", gINIFilePath, "9600"))
-6:          chkAutoConnect.Checked = (Val(ReadINI("General", "Autostart", gINIFilePath, CInt(0))) <> 0)
+6:          chkAutoConnect.Checked = (Val(ReadINI("General", "Autostart", gINIFilePath, 0)) <> 0)
 7:          txtFooter.Text = ReadINI("General", "Footer", gINIFilePath, "")
 8:          If Trim(txtFooter.Text) <> "" Then
 9:              gFooter = txtFooter.Text
@@ -181,17 +181,17 @@ Partial Public Class CuteSMSManager
                 txtMessage.MaxLength = 160 - gFooterLength
             End If
 
-13:         txtRetrySending.Text = Val(ReadINI("Outbox", "Retry", gINIFilePath, CInt(0)))
-14:         txtAutoRefresh.Text = Val(ReadINI("Outbox", "AutoRefresh", gINIFilePath, CInt(0)))
+13:         txtRetrySending.Text = Val(ReadINI("Outbox", "Retry", gINIFilePath, 0))
+14:         txtAutoRefresh.Text = Val(ReadINI("Outbox", "AutoRefresh", gINIFilePath, 0))
 15:         txtPrefix.Text = ReadINI("Outbox", "Prefix", gINIFilePath, "")
-16:         chkAutoSending.Checked = (Val(ReadINI("Outbox", "AutoSend", gINIFilePath, CInt(0))) <> 0)
-17:         chkSaveSentMessage.Checked = (Val(ReadINI("Outbox", "SaveSentMessage", gINIFilePath, CInt(0))) <> 0)
+16:         chkAutoSending.Checked = (Val(ReadINI("Outbox", "AutoSend", gINIFilePath, 0)) <> 0)
+17:         chkSaveSentMessage.Checked = (Val(ReadINI("Outbox", "SaveSentMessage", gINIFilePath, 0)) <> 0)
 18:         gAddPrefix = Trim(txtPrefix.Text)
-19:         chkAutoReceive.Checked = (Val(ReadINI("Inbox", "AutoReceive", gINIFilePath, CInt(0))) <> 0)
-20:         txtAutoReceiveTime.Text = Val(ReadINI("Inbox", "AutoReceiveMin", gINIFilePath, CInt(0)))
-21:         chkDeleteMessage.Checked = (Val(ReadINI("Inbox", "DeleteMessage", gINIFilePath, CInt(0))) <> 0)
-22:         chkReceiveNewMassage.Checked = (Val(ReadINI("Inbox", "ReceiveNewMassage", gINIFilePath, CInt(0))) <> 0)
-23:         chkPlaySound.Checked = (Val(ReadINI("Inbox", "PlaySound", gINIFilePath, CInt(0))) <> 0)
+19:         chkAutoReceive.Checked = (Val(ReadINI("Inbox", "AutoReceive", gINIFilePath, 0)) <> 0)
+20:         txtAutoReceiveTime.Text = Val(ReadINI("Inbox", "AutoReceiveMin", gINIFilePath, 0))
+21:         chkDeleteMessage.Checked = (Val(ReadINI("Inbox", "DeleteMessage", gINIFilePath, 0)) <> 0)
+22:         chkReceiveNewMassage.Checked = (Val(ReadINI("Inbox", "ReceiveNewMassage", gINIFilePath, 0)) <> 0)
+23:         chkPlaySound.Checked = (Val(ReadINI("Inbox", "PlaySound", gINIFilePath, 0)) <> 0)
 24:         txtStartingNumber.Text = ReadINI("Random", "StartNumber", gINIFilePath, "")
 25:         txtNoofDigit.Text = ReadINI("Random", "NoofDigit", gINIFilePath, "")
 26:         txtIncrementBy.Text = ReadINI("Random", "IncrementBy", gINIFilePath, "")
@@ -213,7 +213,7 @@ Partial Public Class CuteSMSManager
 40:         End If
 
 
-41:         databasetype = Val(ReadINI("Database", "Type", gINIFilePath, CInt(0)))
+41:         databasetype = Val(ReadINI("Database", "Type", gINIFilePath, 0))
 
 42:         If databasetype = 2 Then
 43:             rbSQLServer.Checked = True

@@ -26,7 +26,7 @@ Partial Public Class CuteSMSManager
                     ' them a second time.
                     pSuccessCount += 1
 5:                  cnOpen.Execute("insert into outbox_table(compose_date,contact_number,contact_name,subject,message,retry) values('" & _
-                            Format(Now, "dd/MM/yyyy") & "','" & Replace(CStr(grdCompose.Item(1, i).Value), "'", "''") & "','" & Replace(CStr(grdCompose.Item(2, i).Value), "'", "''") & "','" & Replace(CStr(grdCompose.Item(3, i).Value), "'", "''") & "','" & Replace(CStr(grdCompose.Item(4, i).Value), "'", "''") & " " & Replace(gFooter, "'", "''") & "',0" & ")")
+                            Format(Now, "dd/MM/yyyy") & "','" & Replace(grdCompose.Item(1, i).Value, "'", "''") & "','" & Replace(grdCompose.Item(2, i).Value, "'", "''") & "','" & Replace(grdCompose.Item(3, i).Value, "'", "''") & "','" & Replace(grdCompose.Item(4, i).Value, "'", "''") & " " & Replace(gFooter, "'", "''") & "',0" & ")")
                 Else
                     pSkipCount += 1
 6:              End If
@@ -62,7 +62,7 @@ Partial Public Class CuteSMSManager
 2:      If grdOutbox.RowCount > 1 Then
 3:          If MsgBox("Are you sure delete the selected messages?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, proTitle) = MsgBoxResult.Yes Then
 4:              For i As Integer = grdOutbox.SelectedRows.Count - 1 To 0 Step -1
-5:                  cnOpen.Execute("update outbox_table set message='<<Delete from outbox>>" & Replace(CStr(grdOutbox.Item(6, grdOutbox.SelectedRows.Item(i).Index).Value), "'", "''") & "' where sno=" & Val(grdOutbox.Item(0, grdOutbox.SelectedRows.Item(i).Index).Value))
+5:                  cnOpen.Execute("update outbox_table set message='<<Delete from outbox>>" & Replace(grdOutbox.Item(6, grdOutbox.SelectedRows.Item(i).Index).Value, "'", "''") & "' where sno=" & Val(grdOutbox.Item(0, grdOutbox.SelectedRows.Item(i).Index).Value))
 6:                  DeleteRecord(Val(grdOutbox.Item(0, grdOutbox.SelectedRows.Item(i).Index).Value), DeleteType.Outbox)
 7:                  grdOutbox.Rows.Remove(grdOutbox.SelectedRows.Item(i))
 8:              Next

@@ -232,15 +232,12 @@ Partial Public Class CuteSMSManager
                 newMessage(5) = SMS.GetInboxDetails(intCount, SMSClass.Inbox.MessageTime)
 34:
                 newMessage(4) = SMS.GetInboxDetails(intCount, SMSClass.Inbox.Message)
-                Dim conName As String
 35:
-                conName = newMessage(4)
 36:
-                conName = newMessage(2)
 37:
                 ' One Recordset is reused for every message, so it must be closed before the next
                 ' pass opens it again.
-                rsTemp.Open("select contact_name from contact_table where contact_number='" & SqlText(Trim(conName)) & "'", cnOpen, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified, -1)
+                rsTemp.Open("select contact_name from contact_table where contact_number='" & SqlText(Trim(newMessage(2))) & "'", cnOpen, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified, -1)
 38:
                 If rsTemp.EOF = False Then
 39:

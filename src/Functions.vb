@@ -28,8 +28,7 @@ Module Functions
         ' Values longer than 999 characters come back truncated. A value of only whitespace counts
         ' as missing and yields DefaultValue.
         Dim RetVal As New StringBuilder(1000)
-        Dim Result As Integer
-        Result = GetPrivateProfileString(Section, Key, "", RetVal, 1000, FilePath)
+        GetPrivateProfileString(Section, Key, "", RetVal, 1000, FilePath)
         If Trim(RetVal.ToString) = "" Then
             Return DefaultValue
         Else
@@ -600,7 +599,7 @@ Module Functions
 
                     ' Entries for columns the grid no longer has are skipped.
                     If intColIndex <= pGrid.ColumnCount - 1 Then
-                        pGrid.Columns(intColIndex).Width = Val(intColWidth)
+                        pGrid.Columns(intColIndex).Width = intColWidth
                     End If
                 End If
             Next

@@ -518,7 +518,7 @@ Public Class ImportMessages
             rsChk.Open("select * from contact_table where contact_number='" & Replace(Trim(pArray(1)), "'", "''") & "'", cnOpen, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If rsChk.EOF = True Then
                 ' A blank name is stored as a fixed placeholder so the contact still gets a name.
-                If Trim(CStr(pArray(2))) = "" Then pArray(2) = "No Name(Imported)"
+                If Trim(pArray(2)) = "" Then pArray(2) = "No Name(Imported)"
                 ' The group text is replaced by the id returned from GetorSaveGroup before the
                 ' insert.
                 pArray(3) = GetorSaveGroup(pArray(3))
@@ -544,19 +544,19 @@ Public Class ImportMessages
                 WriteINI(SettingName, "Separator", cboSeparator.Text, gImportFilePath, "Tab")
                 WriteINI(SettingName, "SpecialCharactor", txtSpecialChar.Text, gImportFilePath, " ")
                 WriteINI(SettingName, "SheetName", txtSheetName.Text, gImportFilePath, "Sheet1")
-                WriteINI(SettingName, "StartRow", CStr(Val(txtStartRow.Text)), gImportFilePath, "1")
-                WriteINI(SettingName, "EndRow", CStr(Val(txtEndRow.Text)), gImportFilePath, "10000")
-                WriteINI(SettingName, "Phone No Col1", CStr(grdColumnNos.Rows(0).Cells(1).Value), gImportFilePath, " ")
-                WriteINI(SettingName, "Customer Name Col1", CStr(grdColumnNos.Rows(1).Cells(1).Value), gImportFilePath, " ")
+                WriteINI(SettingName, "StartRow", Val(txtStartRow.Text), gImportFilePath, "1")
+                WriteINI(SettingName, "EndRow", Val(txtEndRow.Text), gImportFilePath, "10000")
+                WriteINI(SettingName, "Phone No Col1", grdColumnNos.Rows(0).Cells(1).Value, gImportFilePath, " ")
+                WriteINI(SettingName, "Customer Name Col1", grdColumnNos.Rows(1).Cells(1).Value, gImportFilePath, " ")
                 ' Row 2 is stored under the Subject keys in both modes, so a contacts Group
                 ' mapping also uses these keys.
-                WriteINI(SettingName, "Subject Col1", CStr(grdColumnNos.Rows(2).Cells(1).Value), gImportFilePath, " ")
+                WriteINI(SettingName, "Subject Col1", grdColumnNos.Rows(2).Cells(1).Value, gImportFilePath, " ")
                 ' Message keys exist only for Tag 1, because the contacts grid has no row 3.
-                If Val(Me.Tag) = 1 Then WriteINI(SettingName, "Message Col1", CStr(grdColumnNos.Rows(3).Cells(1).Value), gImportFilePath, " ")
-                WriteINI(SettingName, "Phone No Col2", CStr(grdColumnNos.Rows(0).Cells(2).Value), gImportFilePath, " ")
-                WriteINI(SettingName, "Customer Name Col2", CStr(grdColumnNos.Rows(1).Cells(2).Value), gImportFilePath, " ")
-                WriteINI(SettingName, "Subject Col2", CStr(grdColumnNos.Rows(2).Cells(2).Value), gImportFilePath, " ")
-                If Val(Me.Tag) = 1 Then WriteINI(SettingName, "Message Col2", CStr(grdColumnNos.Rows(3).Cells(2).Value), gImportFilePath, " ")
+                If Val(Me.Tag) = 1 Then WriteINI(SettingName, "Message Col1", grdColumnNos.Rows(3).Cells(1).Value, gImportFilePath, " ")
+                WriteINI(SettingName, "Phone No Col2", grdColumnNos.Rows(0).Cells(2).Value, gImportFilePath, " ")
+                WriteINI(SettingName, "Customer Name Col2", grdColumnNos.Rows(1).Cells(2).Value, gImportFilePath, " ")
+                WriteINI(SettingName, "Subject Col2", grdColumnNos.Rows(2).Cells(2).Value, gImportFilePath, " ")
+                If Val(Me.Tag) = 1 Then WriteINI(SettingName, "Message Col2", grdColumnNos.Rows(3).Cells(2).Value, gImportFilePath, " ")
                 ' Reloads the list so a newly saved name appears at once.
                 Call LoadSettings()
             Else

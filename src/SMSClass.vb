@@ -117,8 +117,7 @@ Public Class SMSClass
             If fSystemTested = False Then
             End If
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("ATI", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("ATI", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 GetMachineName = UCase(CompMsg(getDevType(gReceiveData)))
             Else
@@ -133,8 +132,7 @@ Public Class SMSClass
     Function GetManufacture() As String
         Try
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("AT+CGMI", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("AT+CGMI", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 GetManufacture = UCase(CompMsg(ConvertManufacturerName(gReceiveData)))
             Else
@@ -155,8 +153,7 @@ Public Class SMSClass
     Function GetServiceProvider() As String
         Try
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("AT+COPS?", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("AT+COPS?", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 Return CompMsg(getProvider(gReceiveData))
             Else
@@ -170,8 +167,7 @@ Public Class SMSClass
     Function GetSmsCenterNo() As String
         Try
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("AT+CSCA?", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("AT+CSCA?", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 GetSmsCenterNo = CompMsg(SMSCentreNumber(gReceiveData))
             Else
@@ -188,8 +184,7 @@ Public Class SMSClass
     Function GetBatteryLevel() As String
         Try
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("AT+CBC", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("AT+CBC", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 ' Takes the two characters after the first comma and adds "%": "+CBC: 0,85" gives
                 ' "85%". A one-digit value picks up the CR, which CompMsg strips. With no comma,
@@ -206,8 +201,7 @@ Public Class SMSClass
     Function GetSignalStrength() As String
         Try
             gReceiveData = ""
-            Dim doit As Boolean = sendIt("AT+CSQ", "OK", "ERROR", 1)
-            If doit Then
+            If sendIt("AT+CSQ", "OK", "ERROR", 1) Then
                 Application.DoEvents()
                 ' The signal is the number before the comma of "+CSQ: 20,99", on a scale of 0 to
                 ' 31 (the number after it is the bit error rate): 20 gives "64%".
@@ -682,27 +676,25 @@ Public Class SMSClass
     ''' handled: phone book entries, raw inbox text, or command replies for sendIt.
     ''' </summary>
     Private Sub mscomm_DataReceived(ByVal sender As Object, ByVal e As IO.Ports.SerialDataReceivedEventArgs) Handles Mscomm.DataReceived
-        Dim benu As Object, benu1 As Object
+        Dim received As Object
         Dim gName As String
         Dim gMobNo As String
         Try
             flastErrorMessage = ""
-            benu1 = Mscomm.ReadExisting()
+            received = Mscomm.ReadExisting()
             ' Any incoming data restarts the silence count that Waiting uses to decide the reply
             ' is over.
             flblnCount = False
             fCheckCount = 0
 
-            ' benu starts as Nothing on every call, so mOK, mErr and ">" are searched for within
-            ' this one chunk only.
-            benu = benu & benu1
+            ' mOK, mErr and ">" are searched for within this one chunk only.
             Select Case fRunFun
                 Case "GETADDRESS"
                     Dim vArr As String()
                     ' Fields 1 and 3 are quoted. Element 1 after splitting on the quote is the
                     ' text inside them. A reply with fewer than four fields, such as ERROR, ends
                     ' the chain because no next request is written.
-                    vArr = Split(benu1, ",")
+                    vArr = Split(received, ",")
                     fCheckCount = 0
                     flblnCount = False
                     If UBound(vArr, 1) > 2 Then
@@ -735,19 +727,19 @@ Public Class SMSClass
                         ' 2, 3 and so on.
                         Mscomm.Write("at+cpbr=" & flinti & " " & Chr(13) & Chr(10))
                     End If
-                    If InStr(benu1, "ERROR") <> 0 Then
+                    If InStr(received, "ERROR") <> 0 Then
                         flblnCount = False
                         fCheckCount = 0
                         Exit Sub
                     End If
                 Case "GETINBOX"
-                    gReceiveData = gReceiveData & benu1
+                    gReceiveData = gReceiveData & received
                 ' Default branch, used whenever fRunFun is empty. Replies to Connect's unawaited
                 ' commands also land here and are appended to gReceiveData, before doit is set:
                 ' sendIt's callers read gReceiveData as soon as doit is True.
                 Case Else
-                    gReceiveData = gReceiveData & benu
-                    If InStr(benu, mOK) > 0 Then
+                    gReceiveData = gReceiveData & received
+                    If InStr(received, mOK) > 0 Then
                         ' Each match sleeps 300 ms on the event thread before signalling, so
                         ' sendIt returns at least that long after the reply. mResult ends up as
                         ' "OK", "ERR", or the raw chunk, set before doit: SendSMS reads it as soon
@@ -755,19 +747,19 @@ Public Class SMSClass
                         Thread.Sleep(300)
                         mResult = "OK"
                         doit = True
-                    ElseIf InStr(benu, mErr) > 0 Then
+                    ElseIf InStr(received, mErr) > 0 Then
                         Thread.Sleep(300)
                         mResult = "ERR"
                         doit = True
 
-                    ElseIf InStr(benu, ">") > 0 Then
+                    ElseIf InStr(received, ">") > 0 Then
                         Thread.Sleep(300)
-                        mResult = benu
+                        mResult = received
                         doit = True
 
                     Else
                         Thread.Sleep(300)
-                        mResult = benu
+                        mResult = received
                     End If
 
             End Select
