@@ -1,5 +1,4 @@
 Imports CuteSMSManager.Functions
-Imports CuteSMSManager.SMSFunctions
 
 Partial Public Class CuteSMSManager
     Inherits System.Windows.Forms.Form
