@@ -139,7 +139,7 @@ Public Class SMSClass
                 GetManufacture = "UnKnown"
             End If
             'Check Manufacturer is sony ericsson or not
-            If InStr(GetManufacture, "SONY") > 0 Or InStr(GetManufacture, "SONY") > 0 Or InStr(GetManufacture, "sony") > 0 Or InStr(GetManufacture, "sony") > 0 Then
+            If InStr(GetManufacture, "SONY") > 0 Or InStr(GetManufacture, "sony") > 0 Then
                 blnSonyEricsson = True
             Else
                 blnSonyEricsson = False
