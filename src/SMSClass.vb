@@ -340,11 +340,11 @@ Public Class SMSClass
                         Case Inbox.PhoneNo
                             GetInboxDetails = fInboxdetail(pPosition, 0, 0, 0)
                         Case Inbox.MessageTime
-                            GetInboxDetails = fInboxdetail(pPosition, 0 + 1, 0, 0)
+                            GetInboxDetails = fInboxdetail(pPosition, 1, 0, 0)
                         Case Inbox.MessageDate
-                            GetInboxDetails = fInboxdetail(pPosition, 0, 0 + 1, 0)
+                            GetInboxDetails = fInboxdetail(pPosition, 0, 1, 0)
                         Case Inbox.Message
-                            GetInboxDetails = fInboxdetail(pPosition, 0, 0, 0 + 1)
+                            GetInboxDetails = fInboxdetail(pPosition, 0, 0, 1)
                     End Select
                 Else
                     GetInboxDetails = ""
